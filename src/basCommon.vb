@@ -17,6 +17,137 @@ Module basCommon
     '
     Private Const MODULE_NAME As String = "basCommon"
 
+    '関数トレース(エラー表示用)
+    Public gblFuncStack As clsFuncStack
+    '印刷オブジェクト
+    Public goCoRepObj As clsCoRep
+    '印刷処理のワーク領域
+    Public WorkBuffer(0) As Integer
+    '保存データパス
+    Public gcSavePath As String = ""
+    'デフォルトプリンタ名
+    Public gcPrinter As String = ""
+    'ワーク用フォルダ
+    Public gcTempPath As String = ""
+    '強制終了フラグ
+    Public gblQuitFlg As Boolean
+
+    'プログラムと一緒に配布するデータファイル
+    Private ReadOnly PVT_DATA_FILES() As String = {"Settings.ini", "診療選択肢表.cfx"}
+
+    '
+    '   機能      : データファイルの初期化
+    '
+    '   機能説明  : プログラムのフォルダにあるデータファイルをユーザーデータフォルダにコピーする
+    '               (ユーザーが保存したSettings.iniは上書きしない)
+    Public Sub gCopyDataFile()
+        Const FUNC_NAME As String = "gCopyDataFile"
+
+        Dim lcSrc As String
+        Dim lcDst As String
+
+        gblFuncStack.StartFunc(MODULE_NAME, FUNC_NAME)
+
+        For Each lcFile As String In PVT_DATA_FILES
+            lcSrc = System.IO.Path.Combine(Application.StartupPath, lcFile)
+            lcDst = System.IO.Path.Combine(clsDataPath.UserAppDataPath, lcFile)
+            If System.IO.File.Exists(lcSrc) Then
+                If lcFile <> "Settings.ini" Or Not System.IO.File.Exists(lcDst) Then
+                    System.IO.File.Copy(lcSrc, lcDst, True)
+                End If
+            End If
+        Next
+
+        gblFuncStack.ExitFunc(MODULE_NAME, FUNC_NAME)
+    End Sub
+
+    '
+    '   機能      : ファイル・フォルダの存在チェック
+    '
+    '   返り値    : 存在する(TRUE) / 存在しない(FALSE)
+    '
+    'pcPath     ：ファイル・フォルダのパス
+    'piAttr     ：vbDirectoryの場合、フォルダを調べる
+    Public Function gblExistFile(ByVal pcPath As String, Optional ByVal piAttr As FileAttribute = FileAttribute.Normal) As Boolean
+        If (piAttr And FileAttribute.Directory) <> 0 Then
+            gblExistFile = System.IO.Directory.Exists(pcPath)
+        Else
+            gblExistFile = System.IO.File.Exists(pcPath)
+        End If
+    End Function
+
+    '
+    '   機能      : パスからフォルダ名を取得
+    '
+    '   返り値    : フォルダ名(最後の区切り文字より前)
+    '
+    'pcPath     ：ファイル・フォルダのパス
+    Public Function gcGetDirectoryName(ByVal pcPath As String) As String
+        Dim llPos As Integer
+
+        ' Both "\" and "/" end a folder name.
+        llPos = Math.Max(InStrRev(pcPath, "\"), InStrRev(pcPath, "/"))
+        If llPos = 0 Then
+            gcGetDirectoryName = ""
+        Else
+            gcGetDirectoryName = Left$(pcPath, llPos - 1)
+        End If
+    End Function
+
+    '
+    '   機能      : 保存ファイル名の取得(保存ダイアログ)
+    '
+    '   返り値    : 選択されたファイルのパス　キャンセル時は""
+    '
+    'pcFilter           ：ファイルの種類
+    'pcInitialDirectory ：初期フォルダ
+    'pcInitialFileName  ：初期ファイル名
+    Public Function gcGetSaveFilePath(ByVal pcFilter As String, ByVal pcInitialDirectory As String, ByVal pcInitialFileName As String) As String
+        Dim oDialog As New SaveFileDialog
+
+        gcGetSaveFilePath = ""
+
+        oDialog.Filter = pcFilter
+        oDialog.FilterIndex = 1
+        oDialog.InitialDirectory = pcInitialDirectory
+        oDialog.FileName = pcInitialFileName
+        oDialog.OverwritePrompt = True
+        oDialog.Title = "名前を付けて保存"
+        If oDialog.ShowDialog() = DialogResult.OK Then
+            gcGetSaveFilePath = oDialog.FileName
+        End If
+    End Function
+
+    '
+    '   機能      : CSVファイルの読込(1行ずつ)
+    '
+    '   返り値    : TRUE/FALSE
+    '
+    'pcPath     ：入力ファイルパス
+    'ptRowData  ：読み込んだ行と行数
+    Function gblReadCSVFile(ByVal pcPath As String, ByRef ptRowData As tRowData) As Boolean
+        Const FUNC_NAME As String = "gblReadCSVFile"
+
+        gblFuncStack.StartFunc(MODULE_NAME, FUNC_NAME)
+
+        gblReadCSVFile = False
+        ptRowData.iRowNum = 0
+
+        If Not System.IO.File.Exists(pcPath) Then
+            Call MsgBox("ファイルが見つかりません。" & vbCrLf & pcPath, vbCritical, "診療選択肢評価図描画システム")
+        Else
+            Try
+                ptRowData.cReadRow = System.IO.File.ReadAllLines(pcPath, System.Text.Encoding.GetEncoding("Shift_JIS"))
+                ptRowData.iRowNum = ptRowData.cReadRow.Length
+                gblReadCSVFile = True
+            Catch ex As Exception
+                Call MsgBox("ファイルを読み込めませんでした。" & vbCrLf & ex.Message, vbCritical, "診療選択肢評価図描画システム")
+            End Try
+        End If
+
+        gblFuncStack.ExitFunc(MODULE_NAME, FUNC_NAME)
+    End Function
+
 
     ''' <summary>
     ''' 表示書式設定

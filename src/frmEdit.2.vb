@@ -18,7 +18,7 @@ Partial Public Class frmEdit
 #End Region
 
 #Region "フォームロード"
-    Private Sub frmEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         On Error GoTo catchError
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
@@ -336,7 +336,7 @@ catchError:
 #Region "EnterキーによりTabと同様の効果をもつ為の関数"
     '/* 関数名：Form1_KeyDown
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         '//説明：キー設定を標準のTabキーとは別にすることによって
         '//      TabOrderを動的に設定する。
         '/*	　　MSの推奨は　KeyDown で実装するとの事		   */
@@ -500,7 +500,7 @@ catchError:
 #End Region
 
 #Region "フォームのクローズイベント"
-    Private Sub FrmEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FrmEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim bBlnSave As Boolean
         bBlnSave = False
 

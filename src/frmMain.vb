@@ -272,7 +272,7 @@ ErrHandle:
         ' gblQuitFlg True means a forced quit: the confirmation is skipped, but the work folder
         ' and print object are still released.
         If gblQuitFlg = False Then      ''強制終了ではない場合
-            If MsgBox("終了してもよろしいですか？", vbYesNo + vbQuestion, "診療選択肢評価図描画システム") = MsgBoxResult.No Then
+            If MsgBox("終了してもよろしいですか？", vbYesNo Or vbQuestion, "診療選択肢評価図描画システム") = MsgBoxResult.No Then
                 e.Cancel = True
             Else
                 ''ワーク用フォルダの削除
