@@ -49,7 +49,7 @@ Module basCommon
         gblFuncStack.StartFunc(MODULE_NAME, FUNC_NAME)
 
         For Each lcFile As String In PVT_DATA_FILES
-            lcSrc = System.IO.Path.Combine(Application.StartupPath, lcFile)
+            lcSrc = System.IO.Path.Combine(My.Application.Info.DirectoryPath, lcFile)
             lcDst = System.IO.Path.Combine(clsDataPath.UserAppDataPath, lcFile)
             If System.IO.File.Exists(lcSrc) Then
                 If lcFile <> "Settings.ini" Or Not System.IO.File.Exists(lcDst) Then

@@ -7,7 +7,7 @@ Option Explicit On
 Public Class clsDataPath
 
     ''' <summary>
-    ''' ユーザーのアプリケーションデータフォルダ(読み出し時に無ければ作成される)
+    ''' ユーザーのアプリケーションデータフォルダ(Application.UserAppDataPathは無ければ作成する)
     ''' </summary>
     Public Shared ReadOnly Property UserAppDataPath() As String
         Get
