@@ -340,15 +340,15 @@ Namespace FarPoint.Win.Spread
                 If style.mHAlign.HasValue Then hAlign = style.mHAlign.Value
                 Dim vAlign As CellVerticalAlignment = CellVerticalAlignment.Center
                 If style.mVAlign.HasValue Then vAlign = style.mVAlign.Value
-                Dim cellType As Object = style.CellType
+                Dim cellKind As Object = style.CellType
                 If d IsNot Nothing Then
                     If d.HAlign.HasValue Then hAlign = d.HAlign.Value
                     If d.VAlign.HasValue Then vAlign = d.VAlign.Value
-                    If d.CellType IsNot Nothing Then cellType = d.CellType
+                    If d.CellType IsNot Nothing Then cellKind = d.CellType
                 End If
 
                 Dim wrap As Boolean = False
-                Dim textType As TextCellType = TryCast(cellType, TextCellType)
+                Dim textType As TextCellType = TryCast(cellKind, TextCellType)
                 If textType IsNot Nothing Then
                     wrap = textType.WordWrap
                     If Not textType.Multiline Then
@@ -487,9 +487,7 @@ Namespace FarPoint.Win.Spread
             If mPressed Then
                 If mDownHit.Area <> HitArea.Data Then Exit Sub
                 Dim hit As HitInfo = HitTest(e.X, e.Y)
-                If hit.Area <> HitArea.Data Then
-                    Exit Sub
-                End If
+                If hit.Area <> HitArea.Data Then Exit Sub
                 If hit.Row <> mLastRow OrElse hit.Column <> mLastColumn Then
                     mLastRow = hit.Row
                     mLastColumn = hit.Column
