@@ -250,6 +250,10 @@ Namespace Hos.CnDraw
             turn = ((turn Mod 360) + 360) Mod 360
             Dim vertical As Boolean = (t.Direction = ConDirection.conPortrait OrElse t.Direction = ConDirection.conReversePortrait)
 
+            ' Vertical writing: one character under the other.
+            Dim text As String = t.Text
+            If vertical Then text = String.Join(ControlChars.Lf, Array.ConvertAll(text.Replace(ControlChars.Cr, "").ToCharArray(), Function(c) c.ToString()))
+
             Dim state As GraphicsState = g.Save()
             Try
                 Dim cx As Single = rc.X + rc.Width / 2, cy As Single = rc.Y + rc.Height / 2
@@ -265,9 +269,8 @@ Namespace Hos.CnDraw
                 End If
 
                 Using sf As New StringFormat(StringFormat.GenericTypographic)
-                    sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.MeasureTrailingSpaces
+                    sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.MeasureTrailingSpaces Or StringFormatFlags.NoClip
                     If Not t.AutoLineFeed Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
-                    If vertical Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.DirectionVertical
                     Select Case t.Alignment
                         Case ConAlignment.conAlignCenterBottom : sf.Alignment = StringAlignment.Center
                         Case ConAlignment.conAlignRightBottom : sf.Alignment = StringAlignment.Far
@@ -288,7 +291,7 @@ Namespace Hos.CnDraw
                     Try
                         If t.ShrinkToFit AndAlso box.Width > 0 AndAlso box.Height > 0 Then
                             For k As Integer = 1 To 40
-                                Dim need As SizeF = Measure(t.Text, font, box, sf, t.AutoLineFeed)
+                                Dim need As SizeF = Measure(text, font, box, sf, t.AutoLineFeed)
                                 If need.Width <= box.Width + 0.5F AndAlso need.Height <= box.Height + 0.5F Then Exit For
                                 If size <= 2 Then Exit For
                                 size *= 0.92F
@@ -296,13 +299,25 @@ Namespace Hos.CnDraw
                                 font = New Font(family, size, style, GraphicsUnit.Pixel)
                             Next
                         End If
+                        ' A box lower than the text's lines grows (from its aligned edge) so that the
+                        ' text is drawn whole.
+                        Dim needH As Single = Measure(text, font, box, sf, t.AutoLineFeed).Height
+                        If box.Width > 0 AndAlso needH > box.Height Then
+                            Dim grow As Single = needH - box.Height
+                            Select Case t.VerticalAlignment
+                                Case ConVerticalAlignment.conVertAlignTop
+                                Case ConVerticalAlignment.conVertAlignBottom : box.Y -= grow
+                                Case Else : box.Y -= grow / 2
+                            End Select
+                            box.Height = needH
+                        End If
                         If t.Alignment = ConAlignment.conAlignFullBottom AndAlso Not vertical AndAlso Not t.AutoLineFeed _
-                           AndAlso t.Text.Length > 1 AndAlso box.Width > 0 AndAlso t.Text.IndexOf(ControlChars.Lf) < 0 Then
-                            DrawSpread(t.Text, font, box, sf)
+                           AndAlso text.Length > 1 AndAlso box.Width > 0 AndAlso text.IndexOf(ControlChars.Lf) < 0 Then
+                            DrawSpread(text, font, box, sf)
                         ElseIf box.Width > 0 Then
-                            g.DrawString(t.Text, font, Brushes.Black, box, sf)
+                            g.DrawString(text, font, Brushes.Black, box, sf)
                         Else
-                            g.DrawString(t.Text, font, Brushes.Black, box.X, box.Y, sf)
+                            g.DrawString(text, font, Brushes.Black, box.X, box.Y, sf)
                         End If
                     Finally
                         font.Dispose()
