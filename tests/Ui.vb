@@ -11,6 +11,8 @@ Friend Module Ui
     Private PVT_HOST As Form
     Private ReadOnly PVT_LOCK As New Object
     Private ReadOnly PVT_ANSWERS As New Queue(Of Action(Of Form))
+    ' Mono keeps a closed dialog undisposed; its finalizer fails once its owner is gone.
+    Private ReadOnly PVT_ANSWERED As New List(Of Form)
 
     ''' <summary>Title and text of every dialog answered since the last Run.</summary>
     Public ReadOnly Dialogs As New List(Of String)
@@ -29,6 +31,10 @@ Friend Module Ui
                 Catch ex As Exception
                     failure = ExceptionDispatchInfo.Capture(ex)
                 End Try
+                For Each dialog As Form In PVT_ANSWERED
+                    dialog.Dispose()
+                Next
+                PVT_ANSWERED.Clear()
             End Sub))
         PVT_ANSWERS.Clear()
         If failure IsNot Nothing Then failure.Throw()
@@ -74,6 +80,7 @@ Friend Module Ui
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible Then
                 Dialogs.Add(f.Text & ": " & DialogText(f))
+                PVT_ANSWERED.Add(f)
                 If PVT_ANSWERS.Count > 0 Then
                     PVT_ANSWERS.Dequeue()(f)
                 Else
