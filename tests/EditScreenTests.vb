@@ -102,7 +102,7 @@ Public Class EditScreenTests
     End Sub
 
     <Fact>
-    Public Sub CancelAsksOnlyAfterAChangeAndGoesBackToTheMenu()
+    Public Sub CancelAsksOnlyAfterAChangeAndEndEndsTheProgram()
         Ui.Run(Sub()
                    Dim edit As frmEdit = OpenChart(Chart.Write("cancel.csv", Chart.SampleLines()))
                    edit.CmdBtnCancel.PerformClick()
@@ -111,6 +111,7 @@ Public Class EditScreenTests
                    Assert.True(Menu().Visible)
 
                    edit = OpenChart(Chart.Write("cancel.csv", Chart.SampleLines()))
+                   Dim mainWindow As frmMain = Menu()
                    edit.txtTaisho3.Text = "変更"
                    Ui.Answer(DialogResult.No)
                    edit.CmdBtnCancel.PerformClick()
@@ -121,7 +122,7 @@ Public Class EditScreenTests
                    edit.CmdBtnEnd.PerformClick()
                    Assert.Contains("終了してもよろしいですか？", Ui.Dialogs(1))
                    Assert.True(edit.IsDisposed)
-                   Assert.True(gblQuitFlg)
+                   Assert.True(Ui.WaitFor(Function() mainWindow.IsDisposed))
                End Sub)
     End Sub
 

@@ -33,6 +33,7 @@ Public Class SettingsTests
                    Dim menu As frmMain = StartMenu()
                    Dim before As String = gcPrinter
                    menu.CmdBtnConfig.PerformClick()
+                   Ui.Pump()
                    Dim config As frmConfig = Opened(Of frmConfig)()
                    config.TxtBoxPrinter.Text = "OtherPrinter"
 
@@ -45,8 +46,8 @@ Public Class SettingsTests
                    config.Close()
                    Assert.Contains("終了してもよろしいですか？", Ui.Dialogs(1))
                    Assert.Equal(2, Ui.Dialogs.Count)
-                   Assert.True(gblQuitFlg)
                    Assert.Equal(before, gcPrinter)
+                   Assert.True(Ui.WaitFor(Function() menu.IsDisposed))
                End Sub)
     End Sub
 

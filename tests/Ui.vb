@@ -59,6 +59,15 @@ Friend Module Ui
         Loop
     End Sub
 
+    ''' <summary>Lets the message loop run until the condition holds (at most 5 seconds); returns it.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim until As Date = Now.AddSeconds(5)
+        Do Until condition() OrElse Now > until
+            Pump(50)
+        Loop
+        Return condition()
+    End Function
+
     Private Sub StartHost()
         Dim ready As New ManualResetEvent(False)
         Dim uiThread As New Thread(

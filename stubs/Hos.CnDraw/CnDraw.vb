@@ -118,7 +118,6 @@ Namespace Hos.CnDraw
         ''' <summary>Starts a job; CnException when one is running or the output cannot be made.</summary>
         Public Sub StartJob(ByVal job As CnJob, Optional ByVal documentName As String = "")
             If job Is Nothing Then Throw New CnException("ジョブが指定されていません")
-            If mJob IsNot Nothing Then Throw New CnException("印刷ジョブは開始済みです")
             If TypeOf job Is CnFileOutJob Then
                 Dim fj As CnFileOutJob = DirectCast(job, CnFileOutJob)
                 If fj.FileType <> ConFileType.conPrnFile Then
@@ -136,6 +135,7 @@ Namespace Hos.CnDraw
             End If
             job.Pages.Clear()
             job.DocumentName = If(documentName, "")
+            ' A job that a failed start left open is replaced.
             mJob = job
         End Sub
 

@@ -40,7 +40,6 @@ Namespace Hos.CnView
 
         Private ReadOnly mToolBar As ToolStrip
         Private ReadOnly mPrintButton As ToolStripButton
-        Private ReadOnly mScaleLabel As ToolStripLabel
         Private ReadOnly mStatus As Label
         Private ReadOnly mCanvas As PageCanvas
 
@@ -59,12 +58,7 @@ Namespace Hos.CnView
             mToolBar.GripStyle = ToolStripGripStyle.Hidden
             mPrintButton = New ToolStripButton("印刷")
             AddHandler mPrintButton.Click, AddressOf PrintClicked
-            Dim smaller As New ToolStripButton("縮小")
-            AddHandler smaller.Click, Sub() ViewScale = Math.Max(10, ViewScale - 25)
-            Dim larger As New ToolStripButton("拡大")
-            AddHandler larger.Click, Sub() ViewScale = Math.Min(400, ViewScale + 25)
-            mScaleLabel = New ToolStripLabel("100%")
-            mToolBar.Items.AddRange(New ToolStripItem() {mPrintButton, New ToolStripSeparator(), smaller, larger, mScaleLabel})
+            mToolBar.Items.Add(mPrintButton)
             mToolBar.Visible = False
 
             mStatus = New Label()
@@ -142,7 +136,6 @@ Namespace Hos.CnView
             End Get
             Set(ByVal value As Integer)
                 mViewScale = Math.Max(1, value)
-                mScaleLabel.Text = mViewScale & "%"
                 mCanvas.Relayout()
             End Set
         End Property
