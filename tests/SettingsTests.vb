@@ -28,6 +28,23 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub BrowseButtonsFillTheBoxesFromTheFolderAndPrinterDialogs()
+        Ui.Run(Sub()
+                   StartMenu().CmdBtnConfig.PerformClick()
+                   Dim config As frmConfig = Opened(Of frmConfig)()
+                   config.TxtBoxFolder.Text = Chart.Folder
+                   config.TxtBoxPrinter.Text = ""
+                   Ui.Answer(DialogResult.OK)
+                   config.CmdBtnBrowseFolder.PerformClick()
+                   Ui.Answer(DialogResult.OK)
+                   config.CmdBtnBrowsePrinter.PerformClick()
+                   Assert.Equal(2, Ui.Dialogs.Count)
+                   Assert.Equal(Chart.Folder, config.TxtBoxFolder.Text)
+                   Assert.Equal("TestPrinter", config.TxtBoxPrinter.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CancelAsksAndAfterNoTheCloseBoxAsksToEndTheProgram()
         Ui.Run(Sub()
                    Dim menu As frmMain = StartMenu()
