@@ -113,8 +113,6 @@ DispError:
         Dim lcPath As String
         Dim lcRoot As String
         gblFuncStack.StartFunc(MODULE_NAME, FUNC_NAME)
-        ' This also catches SetAttr, which raises when the file does not exist yet, so that case
-        ' ends in DispError whatever pblErrTrap says.
         On Error GoTo DispError
 
         '返り値の初期化
@@ -128,14 +126,16 @@ DispError:
         'ファイルPATHの設定.(rootからのpathに変更)
         lcPath = lcRoot & pcFileName
 
-        '属性の設定
-        Call SetAttr(lcPath, vbNormal)
+        '属性の設定 (まだ無いファイルは書き込みで作成する)
+        If System.IO.File.Exists(lcPath) Then Call SetAttr(lcPath, vbNormal)
 
         'セクションにデータを書き込む
         If WritePrivateProfileString(pcSec, pcKey, pcVal, lcPath) = 0 Then
 
             '書き込みに失敗した場合
             If pblErrTrap Then GoTo DispError
+            gblFuncStack.ExitFunc(MODULE_NAME, FUNC_NAME)
+            Exit Function
 
         Else
 

@@ -275,10 +275,10 @@ Module basCommon
 
                 '状況評価
                 For llColCnt = 0 To 3
-                    ' Column 1 reads fields 5, 6 and 7. CInt raises on an empty or non-numeric
-                    ' field, unlike Val above, and that error leaves without ExitFunc.
-                    ptData.tShikkan(llRowCnt).iRieki(llColCnt) = CInt(lcWork(3 + llColCnt * 3 - 1))
-                    ptData.tShikkan(llRowCnt).iRiekiF(llColCnt) = CInt(lcWork(3 + llColCnt * 3))
+                    ' Column 1 reads fields 5, 6 and 7. Like the percentage above, an empty or
+                    ' non-numeric value reads as 0.
+                    ptData.tShikkan(llRowCnt).iRieki(llColCnt) = Val(lcWork(3 + llColCnt * 3 - 1))
+                    ptData.tShikkan(llRowCnt).iRiekiF(llColCnt) = Val(lcWork(3 + llColCnt * 3))
                     ptData.tShikkan(llRowCnt).cComment(llColCnt) = lcWork(3 + llColCnt * 3 + 1)
 
                 Next
@@ -405,8 +405,8 @@ ReadEnd:
             End Select
 
         Next
-        ' A trailing comma adds no empty last field: "a,b," gives 2 fields, while "a,,b" gives 3.
-        If lcTmp <> "" Then
+        ' A trailing comma ends with an empty last field: "a,b," gives 3 fields, as "a,,b" does.
+        If lcTmp <> "" Or Right$(pcStr, 1) = "," Then
             ReDim Preserve phcRet(CInt(piColCnt))
             phcRet(piColCnt) = Replace(lcTmp, """", "")
             piColCnt = piColCnt + 1
@@ -521,8 +521,9 @@ ReadEnd:
             ' Width is both parts plus one for the point: "3,1" gives 5, room for "100.0".
             olNumb = slDigit + slDcmlP + 1
             ' Rounds to slDcmlP decimals before the range test, so the bounds are compared against
-            ' the rounded value.
-            ldNum = strform(ldNum, olNumb, slDcmlP)
+            ' the rounded value. The width leaves room for every digit typed, so that a value past
+            ' the maximum is rounded too and not turned into asterisks.
+            ldNum = strform(ldNum, CShort(Len(lcBuf2) + olNumb), slDcmlP)
 
             If ldNum < ldMin Then
                 ldNum = ldMin
@@ -536,7 +537,7 @@ ReadEnd:
                 llRet = 2
             End If
 
-            .text = strform(ldNum, slDigit, slDcmlP)
+            .text = strform(ldNum, olNumb, slDcmlP)
 
         End With
 

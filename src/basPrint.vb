@@ -79,6 +79,7 @@ Module basPrint
         ' A nonzero result means the printer is not ready, and the function returns False without
         ' printing or showing an error.
         If lRet <> 0 Then    '準備中だったら
+            gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, True)
             Exit Function
         End If
 
@@ -91,6 +92,7 @@ Module basPrint
             'プレビュー
             Call gFrmPreviewActivate(PVT_FrmPreview)
             gblPrintPreview = Constants.vbTrue
+            gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, True)
             Exit Function
         End If
 

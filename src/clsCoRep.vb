@@ -200,6 +200,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -237,6 +238,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -268,6 +270,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -299,6 +302,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -330,6 +334,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -353,6 +358,8 @@ L0:
             Case Else
                 status = -1
         End Select
+        ' A form that does not open ends the job started for it.
+        If status = -3 Then Call Wrap_CoAbort(wrk)
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '戻り値の設定
@@ -440,6 +447,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -472,6 +480,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -504,6 +513,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -536,6 +546,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -568,6 +579,7 @@ L0:
                         PVTCnForm = PVTCnDraw.OpenForm(fname)
                     Catch ex As ExceptionInfo.CnException
                         status = -3
+                        Exit Select
                     End Try
 
                     '描画オフセット設定
@@ -592,6 +604,8 @@ L0:
             Case Else 'その他エラー
                 status = -1
         End Select
+        ' A form that does not open ends the job started for it.
+        If status = -3 Then Call Wrap_CoAbort(wrk)
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '戻り値の設定
@@ -1048,9 +1062,9 @@ L0:
                     If PVTCnListField Is Nothing Then
                         status = -2
                     Else
-                        ' A column outside 1 to the column count is rejected with -3 before
+                        ' A column or row outside 1 to its count is rejected with -3 before
                         ' ListCell is called, and raises error 1038 with 列 行 番号が範囲外.
-                        If ix < 1 Or ix > PVTCnListField.Columns.GetLength(0) Or iy < 0 Or iy > PVTCnListField.Rows.GetLength(0) Then
+                        If ix < 1 Or ix > PVTCnListField.Columns.GetLength(0) Or iy < 1 Or iy > PVTCnListField.Rows.GetLength(0) Then
                             status = -3
                         Else
                             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -1278,6 +1292,7 @@ L0:
                     ' closed before the new one is opened, so each job has at most one form open.
                     If PVTCnForm IsNot Nothing Then
                         PVTCnDraw.CloseForm(PVTCnForm)
+                        PVTCnForm = Nothing
                     End If
 
                     PVTCnForm = PVTCnDraw.OpenForm(fname)
@@ -1747,9 +1762,10 @@ L0:
                     PVTCnText.HanFontHeight = fh
                     '全角と半角の設定
                     ''''''''''''''''''''''''''''''''
+                    status = 0
                     Select Case mincho
                         ' mincho 1, 2 and 4 choose one face for both half-width and full-width
-                        ' text. Other values leave the face names unchanged.
+                        ' text. Other values leave the face names unchanged and give -2.
                         Case 1 '明朝
                             PVTCnText.HanFontName = "ＭＳ 明朝"
                             PVTCnText.ZenFontName = "ＭＳ 明朝"
@@ -1772,8 +1788,6 @@ L0:
                     Else
                         PVTCnText.Bold = False
                     End If
-
-                    status = 0
 
                 Catch ex As ExceptionInfo.CnException
                     status = -3
@@ -2933,6 +2947,7 @@ L0:
                         ' overflow that the CnException handler does not catch. The bitmap's own
                         ' resolution is not used here, unlike in Wrap_CoPrintImageArea.
                         sizDest = New Size(bmp.Width / imgDpi * 2540, bmp.Height / imgDpi * 2540)
+                        bmp.Dispose()
                         cnImg = New Hos.CnDraw.Object.CnImage(fname, ptStart, sizDest)
 
                         '描画するイメージの開始X座標を指定する
@@ -3856,6 +3871,7 @@ L0:
                         Else
                             movy = 0
                         End If
+                        bmp.Dispose()
 
 
                         '描画するイメージの開始X座標を指定する

@@ -150,6 +150,7 @@ TRAP_ERROR:
         If iCnt = 0 Then
             MsgBox("「通常使うプリンター」が設定されていません。" + vbCrLf + "「デバイスとプリンター」で設定されているか確認してください。", _
                     MsgBoxStyle.Critical, My.Application.Info.ProductName)
+            gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, True)
             Exit Sub
         End If
 
@@ -262,6 +263,7 @@ TRAP_ERROR:
         ' Once the quit flag is set, the form closes with no question and without showing frmMain.
         If (gblQuitFlg = True) Then
             '終了フラグが立っている場合、以降の処理を中止
+            gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, True)
             Exit Sub
         End If
 

@@ -287,7 +287,7 @@ catchError:
                 Pic = New System.Windows.Forms.PictureBox
                 With Pic
                     .Size = picHMemoriL.Size
-                    .BackColor = picHMemoriS.BackColor
+                    .BackColor = picHMemoriL.BackColor
                     .Parent = pnlSpd
                     .Left = CInt(haba - .Width)
                     .Top = CInt(Height + Cnt)
@@ -509,6 +509,7 @@ catchError:
 
         ' Once quitting has been confirmed, later closes pass without a prompt.
         If (gblQuitFlg = True) Then
+            gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
             Exit Sub
         End If
 

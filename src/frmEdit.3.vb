@@ -469,9 +469,11 @@ ErrTrap:
 
             Next
         ElseIf wlShikkiWidth < PVT_MEMORI_WIDTH * 100 Then
-            ' A shortfall all goes to the column just right of the changed one.
+            ' A shortfall all goes to the column just right of the changed one, or for the last
+            ' column to the one on its left.
             wlNextWidth = PVT_MEMORI_WIDTH * 100 - wlShikkiWidth
-            FpSpdGraph1_Sheet1.SetColumnWidth(llCol + 1, FpSpdGraph1_Sheet1.GetColumnWidth(llCol + 1) + wlNextWidth)
+            wlShikki = IIf(llCol < 4, llCol + 1, llCol - 1)
+            FpSpdGraph1_Sheet1.SetColumnWidth(wlShikki, FpSpdGraph1_Sheet1.GetColumnWidth(wlShikki) + wlNextWidth)
         End If
 
         'セルの情報に反映

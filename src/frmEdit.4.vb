@@ -65,7 +65,7 @@ Partial Public Class frmEdit
 		
 		' 100 times the mark width is the full chart width.
 		If lWideColum + lWidth > (100 * PVT_MEMORI_WIDTH) Then
-			lWidth = lWidth - lWideColum - (100 * PVT_MEMORI_WIDTH)
+			lWidth = (100 * PVT_MEMORI_WIDTH) - lWideColum
 		End If
 		FpSpdGraph1_Sheet1.SetColumnWidth(lIndex, lWidth)
 		Call FpSpdGraph_ColumnWidthChangedEvent(lIndex)

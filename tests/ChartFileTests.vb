@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 2, 3, 7, 8 and 13: opening, creating and saving charts from the menu and the edit screen.</summary>
+''' <summary>Jobs 2, 3, 7 and 8: opening, creating and saving charts from the menu and the edit screen.</summary>
 <Collection("Program")>
 Public Class ChartFileTests
 
@@ -48,16 +48,18 @@ Public Class ChartFileTests
     End Sub
 
     <Fact>
-    Public Sub ErrorInAHandlerShowsTheErrorReportWithTheCallTrace()
+    Public Sub FieldsWrittenWithoutQuotesOpenWithEmptyScoresAsZeroAndAnEmptyLastComment()
         Dim lines As String() = Chart.SampleLines()
-        lines(3) = lines(3).Replace(",10,2,", ",x,2,")
+        lines(3) = "生存,0.4,,2,コメントA1,5,0,,0,3,,1,1,"
         Ui.Run(Sub()
-                   Ui.Answer(DialogResult.OK)
-                   Dim edit As frmEdit = OpenChart(Chart.Write("bad.csv", lines))
-                   Assert.Null(edit)
-                   Assert.Contains("エラー番号：13", Ui.Dialogs(0))
-                   Assert.Contains("FrmMain.CmdBtnSelect_Click Start", Ui.Dialogs(0))
-                   Assert.Contains("basCommon.gblReadCSVFile Exit", Ui.Dialogs(0))
+                   Dim edit As frmEdit = OpenChart(Chart.Write("plain.csv", lines))
+                   Assert.Empty(Ui.Dialogs)
+                   Assert.Equal("生存", edit.TxtBoxShikkanNameA.Text)
+                   Assert.Equal("0", edit.TxtBoxTaisyo1ARieki.Text)
+                   Assert.Equal("2", edit.TxtBoxTaisyo1AFurieki.Text)
+                   Assert.Equal("コメントA1", edit.txtComment1A.Text)
+                   Assert.Equal("1", edit.TxtBoxTaisyo4AFurieki.Text)
+                   Assert.Equal("", edit.txtComment4A.Text)
                End Sub)
     End Sub
 

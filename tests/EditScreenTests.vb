@@ -92,13 +92,41 @@ Public Class EditScreenTests
 
     <Fact>
     Public Sub TypedWeightIsCappedAtWhatTheEarlierGroupsLeave()
+        Dim thirds As String() = Chart.SampleLines()
+        thirds(3) = thirds(3).Replace(",0.4,", ",0.333,")
+        thirds(4) = thirds(4).Replace(",0.3,", ",0.333,")
+        thirds(5) = thirds(5).Replace(",0.1,", ",0.334,")
+        thirds(6) = thirds(6).Replace(",0.1,", ",0,")
+        thirds(7) = thirds(7).Replace(",0.1,", ",0,")
         Ui.Run(Sub()
                    Dim edit As frmEdit = OpenChart(Chart.Write("weight.csv", Chart.SampleLines()))
+                   Dim sheet As FarPoint.Win.Spread.SheetView = edit.FpSpdGraph1_Sheet1
+                   ' A lower weight for the last group gives the rest to the group on its left.
+                   TypeAndEnter(edit.TxtBoxKakuritsuE, "0.05")
+                   Assert.Equal("0.15", edit.TxtBoxKakuritsuD.Text)
+                   Assert.Equal(500, Enumerable.Range(0, 5).Sum(Function(c) sheet.GetColumnWidth(c)))
+
                    TypeAndEnter(edit.TxtBoxKakuritsuB, "0.9")
                    Assert.Equal("0.60", edit.TxtBoxKakuritsuB.Text)
-                   Assert.Equal(300, edit.FpSpdGraph1_Sheet1.GetColumnWidth(1))
+                   Assert.Equal(300, sheet.GetColumnWidth(1))
                    Assert.Equal("0.00", edit.TxtBoxKakuritsuC.Text)
+
+                   ' The capped weight rounds up past what the earlier column's width leaves.
+                   edit = OpenChart(Chart.Write("thirds.csv", thirds))
+                   TypeAndEnter(edit.TxtBoxKakuritsuB, "0.9")
+                   Assert.Equal("0.67", edit.TxtBoxKakuritsuB.Text)
+                   Assert.Equal(335, edit.FpSpdGraph1_Sheet1.GetColumnWidth(1))
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RangeCheckKeepsTheDecimalsAndBringsTooManyDigitsToTheMaximum()
+        Dim box As New TextBox With {.Tag = "3,1,0,100", .Text = "12.34"}
+        Assert.Equal(0S, giCheckValRange(box))
+        Assert.Equal("12.3", box.Text)
+        box.Text = "1234"
+        Assert.Equal(2S, giCheckValRange(box))
+        Assert.Equal("100.0", box.Text)
     End Sub
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-''' <summary>Job 9: the print preview, and the error path the print job rests on.</summary>
+''' <summary>Jobs 9 and 13: the print preview, and the error report of the print job's error paths.</summary>
 <Collection("Program")>
 Public Class PrintTests
 
@@ -40,18 +40,21 @@ Public Class PrintTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub FieldMissingFromTheFormEndsInTheErrorReportAndTheNextPrintWorks()
+    <Theory>
+    <InlineData("field", "<txtTaishoSa2>フィールド名称未定義", "clsCoRep.Wrap_CoPrintDataField Start")>
+    <InlineData("form", "エラー番号：1001" & vbCrLf & "エラー内容：フォームファイル名オープンエラー", "clsCoRep.Wrap_CoINITNAME Start")>
+    Public Sub BrokenFormFileEndsInTheErrorReportAndTheNextPrintWorks(ByVal fault As String, ByVal message As String, ByVal trace As String)
         Ui.Run(Sub()
                    Dim edit As frmEdit = OpenChart(Chart.Write("printfail.csv", Chart.SampleLines()))
                    Dim form As String = Path.Combine(clsDataPath.UserAppDataPath, "診療選択肢表.cfx")
-                   File.WriteAllLines(form, File.ReadAllLines(form).Where(Function(l) Not l.Contains("name=txtTaishoSa2 ")))
+                   If fault = "field" Then File.WriteAllLines(form, File.ReadAllLines(form).Where(Function(l) Not l.Contains("name=txtTaishoSa2 ")))
+                   If fault = "form" Then File.Delete(form)
                    Ui.Answer(DialogResult.OK)
                    edit.CmdBtnPrint.PerformClick()
                    Assert.Null(Opened(Of frmPreview)())
                    Assert.Contains("処理中にエラーが発生しました。", Ui.Dialogs(0))
-                   Assert.Contains("<txtTaishoSa2>フィールド名称未定義", Ui.Dialogs(0))
-                   Assert.Contains("clsCoRep.Wrap_CoPrintDataField Start", Ui.Dialogs(0))
+                   Assert.Contains(message, Ui.Dialogs(0))
+                   Assert.Contains(trace, Ui.Dialogs(0))
 
                    Raise(edit.Button1, "OnClick", EventArgs.Empty)
                    edit.CmdBtnPrint.PerformClick()

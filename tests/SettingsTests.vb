@@ -11,8 +11,11 @@ Public Class SettingsTests
                    Assert.False(menu.Visible)
                    config.TxtBoxFolder.Text = Chart.Folder
                    config.TxtBoxPrinter.Text = "TestPrinter"
+                   ' Saving makes the file when the user data folder has none yet.
+                   IO.File.Delete(IO.Path.Combine(clsDataPath.UserAppDataPath, "Settings.ini"))
                    Ui.Answer(DialogResult.OK)
                    config.CmdBtnSave.PerformClick()
+                   Assert.Single(Ui.Dialogs)
                    Assert.True(config.IsDisposed)
                    Assert.True(menu.Visible)
                    Assert.Equal(Chart.Folder, gcReadIniData("Settings.ini", False, "SystemInfo", "SaveDataPath", ""))
