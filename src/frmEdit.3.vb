@@ -469,10 +469,10 @@ ErrTrap:
 
             Next
         ElseIf wlShikkiWidth < PVT_MEMORI_WIDTH * 100 Then
-            ' A shortfall all goes to the column just right of the changed one, or for the last
-            ' column to the one on its left.
+            ' A shortfall all goes to the column just right of the changed one; the last column
+            ' (read-only, not resizable) takes its own.
             wlNextWidth = PVT_MEMORI_WIDTH * 100 - wlShikkiWidth
-            wlShikki = IIf(llCol < 4, llCol + 1, llCol - 1)
+            wlShikki = Math.Min(llCol + 1, 4)
             FpSpdGraph1_Sheet1.SetColumnWidth(wlShikki, FpSpdGraph1_Sheet1.GetColumnWidth(wlShikki) + wlNextWidth)
         End If
 

@@ -91,7 +91,9 @@ Public Class EditScreenTests
     End Sub
 
     <Fact>
-    Public Sub TypedWeightIsCappedAtWhatTheEarlierGroupsLeave()
+    Public Sub TypedWeightIsCappedAtWhatTheEarlierGroupsLeaveAndTheLastGroupTakesTheRest()
+        Dim belowOne As String() = Chart.SampleLines()
+        belowOne(7) = belowOne(7).Replace(",0.1,", ",0.05,")
         Dim thirds As String() = Chart.SampleLines()
         thirds(3) = thirds(3).Replace(",0.4,", ",0.333,")
         thirds(4) = thirds(4).Replace(",0.3,", ",0.333,")
@@ -100,16 +102,17 @@ Public Class EditScreenTests
         thirds(7) = thirds(7).Replace(",0.1,", ",0,")
         Ui.Run(Sub()
                    Dim edit As frmEdit = OpenChart(Chart.Write("weight.csv", Chart.SampleLines()))
-                   Dim sheet As FarPoint.Win.Spread.SheetView = edit.FpSpdGraph1_Sheet1
-                   ' A lower weight for the last group gives the rest to the group on its left.
-                   TypeAndEnter(edit.TxtBoxKakuritsuE, "0.05")
-                   Assert.Equal("0.15", edit.TxtBoxKakuritsuD.Text)
-                   Assert.Equal(500, Enumerable.Range(0, 5).Sum(Function(c) sheet.GetColumnWidth(c)))
-
                    TypeAndEnter(edit.TxtBoxKakuritsuB, "0.9")
                    Assert.Equal("0.60", edit.TxtBoxKakuritsuB.Text)
-                   Assert.Equal(300, sheet.GetColumnWidth(1))
+                   Assert.Equal(300, edit.FpSpdGraph1_Sheet1.GetColumnWidth(1))
                    Assert.Equal("0.00", edit.TxtBoxKakuritsuC.Text)
+
+                   ' Weights that sum below 1: Enter in the last (read-only) box gives it the rest.
+                   edit = OpenChart(Chart.Write("short.csv", belowOne))
+                   Raise(edit.TxtBoxKakuritsuE, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("0.10", edit.TxtBoxKakuritsuE.Text)
+                   Assert.Equal("0.10", edit.TxtBoxKakuritsuD.Text)
+                   Assert.Equal(500, Enumerable.Range(0, 5).Sum(Function(c) edit.FpSpdGraph1_Sheet1.GetColumnWidth(c)))
 
                    ' The capped weight rounds up past what the earlier column's width leaves.
                    edit = OpenChart(Chart.Write("thirds.csv", thirds))
