@@ -14,8 +14,12 @@ if [ ${#need[@]} -gt 0 ]; then
 fi
 
 # The program's printer lists come from CUPS: one queue whose output is discarded.
-pgrep -x cupsd >/dev/null || cupsd
-for _ in $(seq 40); do lpstat -r >/dev/null 2>&1 && break; sleep 0.25; done
+# lpstat -r answers 0 either way, so its words tell whether the scheduler is up.
+for _ in $(seq 40); do
+    lpstat -r 2>/dev/null | grep -qx 'scheduler is running' && break
+    pgrep -x cupsd >/dev/null || cupsd
+    sleep 0.25
+done
 lpstat -p TestPrinter >/dev/null 2>&1 || lpadmin -p TestPrinter -E -v file:///dev/null
 lpstat -d 2>/dev/null | grep -q ':' || lpadmin -d TestPrinter
 
