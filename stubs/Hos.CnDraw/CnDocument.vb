@@ -110,12 +110,12 @@ Namespace Hos.CnDraw
                 r = New CnRecord("BOX")
                 AddBox(r, b)
                 r.Add("r", b.Round)
-                AddShape(r, b.FillPattern, b.LineStyle, b.LineWidth, b.Transparent, b.Frame)
+                AddShape(r, b)
             ElseIf TypeOf item Is CnCircle Then
                 Dim c As CnCircle = DirectCast(item, CnCircle)
                 r = New CnRecord("CIRCLE")
                 AddBox(r, c)
-                AddShape(r, c.FillPattern, c.LineStyle, c.LineWidth, c.Transparent, c.Frame)
+                AddShape(r, c)
             ElseIf TypeOf item Is CnArc Then
                 Dim a As CnArc = DirectCast(item, CnArc)
                 r = New CnRecord("ARC")
@@ -123,7 +123,7 @@ Namespace Hos.CnDraw
                 r.Add("cx", a.CenterX) : r.Add("cy", a.CenterY)
                 r.Add("rx", a.RadiusX) : r.Add("ry", a.RadiusY)
                 r.Add("sa", a.StartAngle) : r.Add("ea", a.EndAngle)
-                AddShape(r, a.FillPattern, a.LineStyle, a.LineWidth, a.Transparent, a.Frame)
+                AddShape(r, a)
             ElseIf TypeOf item Is CnImage Then
                 Dim i As CnImage = DirectCast(item, CnImage)
                 r = New CnRecord("IMAGE")
@@ -140,10 +140,9 @@ Namespace Hos.CnDraw
             r.Add("x", o.StartX) : r.Add("y", o.StartY) : r.Add("w", o.Width) : r.Add("h", o.Height)
         End Sub
 
-        Private Shared Sub AddShape(ByVal r As CnRecord, ByVal fill As ConFillPattern, ByVal style As ConLineStyle,
-                                    ByVal lw As Integer, ByVal transparent As Boolean, ByVal frame As Boolean)
-            r.Add("fill", fill.ToString()) : r.Add("style", style.ToString()) : r.Add("lw", lw)
-            r.Add("transparent", transparent) : r.Add("frame", frame)
+        Private Shared Sub AddShape(ByVal r As CnRecord, ByVal s As CnShape)
+            r.Add("fill", s.FillPattern.ToString()) : r.Add("style", s.LineStyle.ToString()) : r.Add("lw", s.LineWidth)
+            r.Add("transparent", s.Transparent) : r.Add("frame", s.Frame)
         End Sub
 
         Private Shared Function FromRecord(ByVal r As CnRecord) As CnObject
@@ -171,28 +170,19 @@ Namespace Hos.CnDraw
                 Case "BOX"
                     Dim b As New CnBox(0, 0, 0, 0, r.Int("r", 0))
                     ReadBox(r, b)
-                    b.FillPattern = r.EnumValue("fill", ConFillPattern.conPatternNoFill)
-                    b.LineStyle = r.EnumValue("style", ConLineStyle.conLineSolid)
-                    b.LineWidth = r.Int("lw", 1)
-                    b.Transparent = r.Bool("transparent", True) : b.Frame = r.Bool("frame", True)
+                    ReadShape(r, b)
                     Return b
                 Case "CIRCLE"
                     Dim c As New CnCircle(0, 0, 0, 0)
                     ReadBox(r, c)
-                    c.FillPattern = r.EnumValue("fill", ConFillPattern.conPatternNoFill)
-                    c.LineStyle = r.EnumValue("style", ConLineStyle.conLineSolid)
-                    c.LineWidth = r.Int("lw", 1)
-                    c.Transparent = r.Bool("transparent", True) : c.Frame = r.Bool("frame", True)
+                    ReadShape(r, c)
                     Return c
                 Case "ARC"
                     Dim a As New CnArc(r.EnumValue("type", ConArcType.conArc))
                     a.CenterX = r.Int("cx") : a.CenterY = r.Int("cy")
                     a.RadiusX = r.Int("rx") : a.RadiusY = r.Int("ry")
                     a.StartAngle = r.Int("sa") : a.EndAngle = r.Int("ea")
-                    a.FillPattern = r.EnumValue("fill", ConFillPattern.conPatternNoFill)
-                    a.LineStyle = r.EnumValue("style", ConLineStyle.conLineSolid)
-                    a.LineWidth = r.Int("lw", 1)
-                    a.Transparent = r.Bool("transparent", True) : a.Frame = r.Bool("frame", True)
+                    ReadShape(r, a)
                     Return a
                 Case "IMAGE"
                     Dim i As New CnImage(r.Str("file"), New Point(r.Int("x"), r.Int("y")), New Size(r.Int("w"), r.Int("h")))
@@ -204,6 +194,13 @@ Namespace Hos.CnDraw
 
         Private Shared Sub ReadBox(ByVal r As CnRecord, ByVal o As CnObject)
             o.StartX = r.Int("x") : o.StartY = r.Int("y") : o.Width = r.Int("w") : o.Height = r.Int("h")
+        End Sub
+
+        Private Shared Sub ReadShape(ByVal r As CnRecord, ByVal s As CnShape)
+            s.FillPattern = r.EnumValue("fill", ConFillPattern.conPatternNoFill)
+            s.LineStyle = r.EnumValue("style", ConLineStyle.conLineSolid)
+            s.LineWidth = r.Int("lw", 1)
+            s.Transparent = r.Bool("transparent", True) : s.Frame = r.Bool("frame", True)
         End Sub
     End Class
 

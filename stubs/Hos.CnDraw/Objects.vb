@@ -219,17 +219,13 @@ Namespace Hos.CnDraw.Object
         Public Property Transparent() As Boolean = True
     End Class
 
-    ''' <summary>A rectangle, optionally with rounded corners (Round: corner radius in 0.01 mm).</summary>
-    Public Class CnBox
+    ''' <summary>A closed shape (box, ellipse, arc): its fill and outline.</summary>
+    Public MustInherit Class CnShape
         Inherits Global.Hos.CnDraw.CnObject
 
-        Public Sub New(ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer, ByVal round As Integer)
-            StartX = x : StartY = y : Width = w : Height = h : Me.Round = round
-        End Sub
-
-        Friend Property Round() As Integer
         Public Property FillPattern() As ConFillPattern = ConFillPattern.conPatternNoFill
         Public Property LineStyle() As ConLineStyle = ConLineStyle.conLineSolid
+        ''' <summary>Line width in 0.01 mm.</summary>
         Public Property LineWidth() As Integer = 1
         ''' <summary>False paints the inside white before the pattern.</summary>
         Public Property Transparent() As Boolean = True
@@ -237,19 +233,25 @@ Namespace Hos.CnDraw.Object
         Public Property Frame() As Boolean = True
     End Class
 
+    ''' <summary>A rectangle, optionally with rounded corners (Round: corner radius in 0.01 mm).</summary>
+    Public Class CnBox
+        Inherits CnShape
+
+        Public Sub New(ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer, ByVal round As Integer)
+            StartX = x : StartY = y : Width = w : Height = h : Me.Round = round
+        End Sub
+
+        Friend Property Round() As Integer
+    End Class
+
     ''' <summary>An ellipse given by its center and radii.</summary>
     Public Class CnCircle
-        Inherits Global.Hos.CnDraw.CnObject
+        Inherits CnShape
 
         Public Sub New(ByVal centerX As Integer, ByVal centerY As Integer, ByVal radiusX As Integer, ByVal radiusY As Integer)
             StartX = centerX - radiusX : StartY = centerY - radiusY : Width = 2 * radiusX : Height = 2 * radiusY
         End Sub
 
-        Public Property FillPattern() As ConFillPattern = ConFillPattern.conPatternNoFill
-        Public Property LineStyle() As ConLineStyle = ConLineStyle.conLineSolid
-        Public Property LineWidth() As Integer = 1
-        Public Property Transparent() As Boolean = True
-        Public Property Frame() As Boolean = True
     End Class
 
     ''' <summary>
@@ -258,7 +260,7 @@ Namespace Hos.CnDraw.Object
     ''' seen on the page, and equal angles give the whole ellipse.
     ''' </summary>
     Public Class CnArc
-        Inherits Global.Hos.CnDraw.CnObject
+        Inherits CnShape
 
         Public Sub New(ByVal arcType As ConArcType)
             Me.ArcType = arcType
@@ -271,11 +273,6 @@ Namespace Hos.CnDraw.Object
         Public Property RadiusY() As Integer
         Public Property StartAngle() As Integer
         Public Property EndAngle() As Integer
-        Public Property FillPattern() As ConFillPattern = ConFillPattern.conPatternNoFill
-        Public Property LineStyle() As ConLineStyle = ConLineStyle.conLineSolid
-        Public Property LineWidth() As Integer = 1
-        Public Property Transparent() As Boolean = True
-        Public Property Frame() As Boolean = True
 
         Friend Overrides Function CopyMoved(ByVal dx As Integer, ByVal dy As Integer) As Global.Hos.CnDraw.CnObject
             Dim c As CnArc = DirectCast(MyBase.CopyMoved(dx, dy), CnArc)

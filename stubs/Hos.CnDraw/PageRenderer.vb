@@ -91,13 +91,13 @@ Namespace Hos.CnDraw
                     Else
                         path.AddRectangle(rc)
                     End If
-                    DrawShape(path, b.FillPattern, b.LineStyle, b.LineWidth, b.Transparent, b.Frame)
+                    DrawShape(path, b)
                 End Using
             ElseIf TypeOf item Is CnCircle Then
                 Dim c As CnCircle = DirectCast(item, CnCircle)
                 Using path As New GraphicsPath()
                     path.AddEllipse(Rect(c))
-                    DrawShape(path, c.FillPattern, c.LineStyle, c.LineWidth, c.Transparent, c.Frame)
+                    DrawShape(path, c)
                 End Using
             ElseIf TypeOf item Is CnArc Then
                 DrawArc(DirectCast(item, CnArc))
@@ -119,11 +119,11 @@ Namespace Hos.CnDraw
                 Select Case a.ArcType
                     Case ConArcType.conPie
                         path.AddPie(rc.X, rc.Y, rc.Width, rc.Height, startDeg, sweep)
-                        DrawShape(path, a.FillPattern, a.LineStyle, a.LineWidth, a.Transparent, a.Frame)
+                        DrawShape(path, a)
                     Case ConArcType.conChord
                         path.AddArc(rc, startDeg, sweep)
                         path.CloseFigure()
-                        DrawShape(path, a.FillPattern, a.LineStyle, a.LineWidth, a.Transparent, a.Frame)
+                        DrawShape(path, a)
                     Case Else
                         path.AddArc(rc, startDeg, sweep)
                         Using pen As Pen = MakePen(a.LineStyle, a.LineWidth)
@@ -146,10 +146,9 @@ Namespace Hos.CnDraw
         End Function
 
         ''' <summary>Fills a closed shape (white when not transparent, then the pattern) and draws its frame.</summary>
-        Private Sub DrawShape(ByVal path As GraphicsPath, ByVal fill As ConFillPattern, ByVal style As ConLineStyle,
-                              ByVal width As Integer, ByVal transparent As Boolean, ByVal frame As Boolean)
-            If Not transparent OrElse fill = ConFillPattern.conPatternWhite Then g.FillPath(Brushes.White, path)
-            Select Case fill
+        Private Sub DrawShape(ByVal path As GraphicsPath, ByVal s As CnShape)
+            If Not s.Transparent OrElse s.FillPattern = ConFillPattern.conPatternWhite Then g.FillPath(Brushes.White, path)
+            Select Case s.FillPattern
                 Case ConFillPattern.conPatternNoFill, ConFillPattern.conPatternWhite
                 Case ConFillPattern.conPatternVertical : Hatch(path, True, False, 0)
                 Case ConFillPattern.conPatternHorizontal : Hatch(path, False, True, 0)
@@ -171,8 +170,8 @@ Namespace Hos.CnDraw
                 Case ConFillPattern.conPatternWRound
                     Using b As New HatchBrush(HatchStyle.DottedDiamond, Color.Black, Color.Transparent) : g.FillPath(b, path) : End Using
             End Select
-            If frame Then
-                Using pen As Pen = MakePen(style, width)
+            If s.Frame Then
+                Using pen As Pen = MakePen(s.LineStyle, s.LineWidth)
                     g.DrawPath(pen, path)
                 End Using
             End If
