@@ -204,26 +204,26 @@ Namespace FarPoint.Win.Spread
             Dim hdrCols As ColumnCollection = s.RowHeader.Columns
             ReDim geo.HdrColWidth(hdrCols.Count - 1)
             For i As Integer = 0 To hdrCols.Count - 1
-                geo.HdrColWidth(i) = hdrCols(i).PixelWidth
+                geo.HdrColWidth(i) = hdrCols(i).PixelSize
             Next
             geo.DataLeft = Place(geo.OriginX, geo.HdrColWidth, geo.HdrColLeft)
 
             Dim hdrRows As RowCollection = s.ColumnHeader.Rows
             ReDim geo.HdrRowHeight(hdrRows.Count - 1)
             For i As Integer = 0 To hdrRows.Count - 1
-                geo.HdrRowHeight(i) = hdrRows(i).PixelHeight
+                geo.HdrRowHeight(i) = hdrRows(i).PixelSize
             Next
             geo.DataTop = Place(geo.OriginY, geo.HdrRowHeight, geo.HdrRowTop)
 
             ReDim geo.ColWidth(s.Columns.Count - 1)
             For i As Integer = 0 To s.Columns.Count - 1
-                geo.ColWidth(i) = s.Columns(i).PixelWidth
+                geo.ColWidth(i) = s.Columns(i).PixelSize
             Next
             geo.DataRight = Place(geo.DataLeft, geo.ColWidth, geo.ColLeft)
 
             ReDim geo.RowHeight(s.Rows.Count - 1)
             For i As Integer = 0 To s.Rows.Count - 1
-                geo.RowHeight(i) = s.Rows(i).PixelHeight
+                geo.RowHeight(i) = s.Rows(i).PixelSize
             Next
             geo.DataBottom = Place(geo.DataTop, geo.RowHeight, geo.RowTop)
             Return geo

@@ -4,44 +4,64 @@ Imports System.Collections.Generic
 
 Namespace FarPoint.Win.Spread
 
-    Public Class Row
-        Private ReadOnly mOwner As RowCollection
-        Private ReadOnly mIsDefault As Boolean
-        Friend mHeight As Integer = -1          ' -1: not set
+    ''' <summary>What a row and a column share: a size (height or width) and whether it may be resized.</summary>
+    Public MustInherit Class SheetLine
+        Private ReadOnly mSheet As SheetView
+        Private ReadOnly mDefault As SheetLine  ' Nothing: this is the Default line
+        Friend mSize As Integer = -1            ' -1: not set
         Private mResizable As Boolean? = Nothing
+
+        Friend Sub New(ByVal sheet As SheetView, ByVal defaultLine As SheetLine)
+            mSheet = sheet
+            mDefault = defaultLine
+        End Sub
+
+        Friend Sub Changed()
+            mSheet.Changed()
+        End Sub
+
+        ''' <summary>Size in pixels; a line with no own size takes the Default line's.</summary>
+        Friend ReadOnly Property PixelSize As Integer
+            Get
+                If mSize >= 0 OrElse mDefault Is Nothing Then Return Math.Max(0, mSize)
+                Return mDefault.PixelSize
+            End Get
+        End Property
+
+        ''' <summary>Stores the size in whole pixels.</summary>
+        Protected Sub SetSize(ByVal value As Single)
+            mSize = Math.Max(0, CInt(value))
+            Changed()
+        End Sub
+
+        Public Property Resizable As Boolean
+            Get
+                If mResizable.HasValue Then Return mResizable.Value
+                If mDefault Is Nothing Then Return True
+                Return mDefault.Resizable
+            End Get
+            Set(ByVal value As Boolean)
+                mResizable = value
+            End Set
+        End Property
+    End Class
+
+    Public Class Row
+        Inherits SheetLine
+
         Private mBorder As FarPoint.Win.Border
 
-        Friend Sub New(ByVal owner As RowCollection, ByVal isDefault As Boolean)
-            mOwner = owner
-            mIsDefault = isDefault
+        Friend Sub New(ByVal sheet As SheetView, ByVal defaultRow As Row)
+            MyBase.New(sheet, defaultRow)
         End Sub
 
         ''' <summary>Height in pixels (whole pixels are stored).</summary>
         Public Property Height As Single
             Get
-                Return PixelHeight
+                Return PixelSize
             End Get
             Set(ByVal value As Single)
-                mHeight = Math.Max(0, CInt(value))
-                mOwner.Changed()
-            End Set
-        End Property
-
-        Friend ReadOnly Property PixelHeight As Integer
-            Get
-                If mHeight >= 0 OrElse mIsDefault Then Return Math.Max(0, mHeight)
-                Return mOwner.Default.PixelHeight
-            End Get
-        End Property
-
-        Public Property Resizable As Boolean
-            Get
-                If mResizable.HasValue Then Return mResizable.Value
-                If mIsDefault Then Return True
-                Return mOwner.Default.Resizable
-            End Get
-            Set(ByVal value As Boolean)
-                mResizable = value
+                SetSize(value)
             End Set
         End Property
 
@@ -51,49 +71,27 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(ByVal value As FarPoint.Win.Border)
                 mBorder = value
-                mOwner.Changed()
+                Changed()
             End Set
         End Property
     End Class
 
     Public Class Column
-        Private ReadOnly mOwner As ColumnCollection
-        Private ReadOnly mIsDefault As Boolean
-        Friend mWidth As Integer = -1           ' -1: not set
-        Private mResizable As Boolean? = Nothing
+        Inherits SheetLine
+
         Private mLabel As String = ""
 
-        Friend Sub New(ByVal owner As ColumnCollection, ByVal isDefault As Boolean)
-            mOwner = owner
-            mIsDefault = isDefault
+        Friend Sub New(ByVal sheet As SheetView, ByVal defaultColumn As Column)
+            MyBase.New(sheet, defaultColumn)
         End Sub
 
         ''' <summary>Width in pixels (whole pixels are stored).</summary>
         Public Property Width As Single
             Get
-                Return PixelWidth
+                Return PixelSize
             End Get
             Set(ByVal value As Single)
-                mWidth = Math.Max(0, CInt(value))
-                mOwner.Changed()
-            End Set
-        End Property
-
-        Friend ReadOnly Property PixelWidth As Integer
-            Get
-                If mWidth >= 0 OrElse mIsDefault Then Return Math.Max(0, mWidth)
-                Return mOwner.Default.PixelWidth
-            End Get
-        End Property
-
-        Public Property Resizable As Boolean
-            Get
-                If mResizable.HasValue Then Return mResizable.Value
-                If mIsDefault Then Return True
-                Return mOwner.Default.Resizable
-            End Get
-            Set(ByVal value As Boolean)
-                mResizable = value
+                SetSize(value)
             End Set
         End Property
 
@@ -104,33 +102,31 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(ByVal value As String)
                 mLabel = If(value, "")
-                mOwner.Changed()
+                Changed()
             End Set
         End Property
     End Class
 
-    Public Class RowCollection
-        Private ReadOnly mSheet As SheetView
-        Private ReadOnly mDefault As Row
-        Private ReadOnly mItems As New List(Of Row)
+    ''' <summary>The rows or the columns of a sheet or header, and their Default line.</summary>
+    Public MustInherit Class SheetLineCollection(Of T As SheetLine)
+        Private ReadOnly mDefault As T
+        Private ReadOnly mItems As New List(Of T)
 
-        Friend Sub New(ByVal sheet As SheetView, ByVal defaultHeight As Integer)
-            mSheet = sheet
-            mDefault = New Row(Me, True)
-            mDefault.mHeight = defaultHeight
+        Protected Sub New(ByVal defaultLine As T, ByVal defaultSize As Integer)
+            mDefault = defaultLine
+            mDefault.mSize = defaultSize
         End Sub
 
-        Friend Sub Changed()
-            mSheet.Changed()
-        End Sub
+        ''' <summary>A new line that takes its settings from the Default line.</summary>
+        Protected MustOverride Function NewLine() As T
 
         Friend Sub SetCount(ByVal count As Integer)
             count = Math.Max(0, count)
             While mItems.Count < count
-                mItems.Add(New Row(Me, False))
+                mItems.Add(NewLine())
             End While
             If mItems.Count > count Then mItems.RemoveRange(count, mItems.Count - count)
-            Changed()
+            mDefault.Changed()
         End Sub
 
         Public ReadOnly Property Count As Integer
@@ -139,69 +135,51 @@ Namespace FarPoint.Win.Spread
             End Get
         End Property
 
-        ''' <summary>The row whose settings apply to every row that has no own setting.</summary>
-        Public ReadOnly Property [Default] As Row
+        ''' <summary>The line whose settings apply to every line that has no own setting.</summary>
+        Public ReadOnly Property [Default] As T
             Get
                 Return mDefault
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Row
+        Default Public ReadOnly Property Item(ByVal index As Integer) As T
             Get
                 Return mItems(index)
             End Get
         End Property
 
-        Public Function [Get](ByVal index As Integer) As Row
+        Public Function [Get](ByVal index As Integer) As T
             Return mItems(index)
         End Function
     End Class
 
-    Public Class ColumnCollection
+    Public Class RowCollection
+        Inherits SheetLineCollection(Of Row)
+
         Private ReadOnly mSheet As SheetView
-        Private ReadOnly mDefault As Column
-        Private ReadOnly mItems As New List(Of Column)
+
+        Friend Sub New(ByVal sheet As SheetView, ByVal defaultHeight As Integer)
+            MyBase.New(New Row(sheet, Nothing), defaultHeight)
+            mSheet = sheet
+        End Sub
+
+        Protected Overrides Function NewLine() As Row
+            Return New Row(mSheet, [Default])
+        End Function
+    End Class
+
+    Public Class ColumnCollection
+        Inherits SheetLineCollection(Of Column)
+
+        Private ReadOnly mSheet As SheetView
 
         Friend Sub New(ByVal sheet As SheetView, ByVal defaultWidth As Integer)
+            MyBase.New(New Column(sheet, Nothing), defaultWidth)
             mSheet = sheet
-            mDefault = New Column(Me, True)
-            mDefault.mWidth = defaultWidth
         End Sub
 
-        Friend Sub Changed()
-            mSheet.Changed()
-        End Sub
-
-        Friend Sub SetCount(ByVal count As Integer)
-            count = Math.Max(0, count)
-            While mItems.Count < count
-                mItems.Add(New Column(Me, False))
-            End While
-            If mItems.Count > count Then mItems.RemoveRange(count, mItems.Count - count)
-            Changed()
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mItems.Count
-            End Get
-        End Property
-
-        ''' <summary>The column whose settings apply to every column that has no own setting.</summary>
-        Public ReadOnly Property [Default] As Column
-            Get
-                Return mDefault
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Column
-            Get
-                Return mItems(index)
-            End Get
-        End Property
-
-        Public Function [Get](ByVal index As Integer) As Column
-            Return mItems(index)
+        Protected Overrides Function NewLine() As Column
+            Return New Column(mSheet, [Default])
         End Function
     End Class
 

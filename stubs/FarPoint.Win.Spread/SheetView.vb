@@ -246,7 +246,7 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Width of a data column in pixels; 0 for a column that does not exist.</summary>
         Public Function GetColumnWidth(ByVal column As Integer) As Integer
             If column < 0 OrElse column >= mColumns.Count Then Return 0
-            Return mColumns(column).PixelWidth
+            Return mColumns(column).PixelSize
         End Function
 
         ''' <summary>Sets a data column's width, rounded to whole pixels. Raises no event.
@@ -259,7 +259,7 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Height of a data row in pixels; 0 for a row that does not exist.</summary>
         Public Function GetRowHeight(ByVal row As Integer) As Integer
             If row < 0 OrElse row >= mRows.Count Then Return 0
-            Return mRows(row).PixelHeight
+            Return mRows(row).PixelSize
         End Function
 
         Public Sub SetRowHeight(ByVal row As Integer, ByVal height As Single)
