@@ -193,6 +193,15 @@ Namespace FarPoint.Win.Spread
             Return p
         End Function
 
+        ' The pixel sizes of rows or columns, in order.
+        Private Shared Function Sizes(Of T As SheetLine)(ByVal lines As SheetLineCollection(Of T)) As Integer()
+            Dim result(lines.Count - 1) As Integer
+            For i As Integer = 0 To lines.Count - 1
+                result(i) = lines(i).PixelSize
+            Next
+            Return result
+        End Function
+
         Private Function MakeGeometry() As Geometry
             If mSheets.Count = 0 Then Return Nothing
             Dim s As SheetView = mSheets(0)
@@ -201,30 +210,13 @@ Namespace FarPoint.Win.Spread
             geo.OriginX = BorderSize()
             geo.OriginY = BorderSize()
 
-            Dim hdrCols As ColumnCollection = s.RowHeader.Columns
-            ReDim geo.HdrColWidth(hdrCols.Count - 1)
-            For i As Integer = 0 To hdrCols.Count - 1
-                geo.HdrColWidth(i) = hdrCols(i).PixelSize
-            Next
+            geo.HdrColWidth = Sizes(s.RowHeader.Columns)
             geo.DataLeft = Place(geo.OriginX, geo.HdrColWidth, geo.HdrColLeft)
-
-            Dim hdrRows As RowCollection = s.ColumnHeader.Rows
-            ReDim geo.HdrRowHeight(hdrRows.Count - 1)
-            For i As Integer = 0 To hdrRows.Count - 1
-                geo.HdrRowHeight(i) = hdrRows(i).PixelSize
-            Next
+            geo.HdrRowHeight = Sizes(s.ColumnHeader.Rows)
             geo.DataTop = Place(geo.OriginY, geo.HdrRowHeight, geo.HdrRowTop)
-
-            ReDim geo.ColWidth(s.Columns.Count - 1)
-            For i As Integer = 0 To s.Columns.Count - 1
-                geo.ColWidth(i) = s.Columns(i).PixelSize
-            Next
+            geo.ColWidth = Sizes(s.Columns)
             geo.DataRight = Place(geo.DataLeft, geo.ColWidth, geo.ColLeft)
-
-            ReDim geo.RowHeight(s.Rows.Count - 1)
-            For i As Integer = 0 To s.Rows.Count - 1
-                geo.RowHeight(i) = s.Rows(i).PixelSize
-            Next
+            geo.RowHeight = Sizes(s.Rows)
             geo.DataBottom = Place(geo.DataTop, geo.RowHeight, geo.RowTop)
             Return geo
         End Function
