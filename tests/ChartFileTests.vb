@@ -88,7 +88,6 @@ Public Class ChartFileTests
                    edit.txtShoken.Text = "新しい所見"
                    edit.txtTaisho2.Text = "新しい対処"
                    edit.txtComment3E.Text = "コメント3E"
-                   edit.TxtBoxShikkanNameB.Text = "生活"
                    TypeAndEnter(edit.TxtBoxShikkanNameB, "生活")
                    Ui.Answer(Sub(dialog) SaveAs(dialog, target))
                    Ui.Answer(DialogResult.OK)

@@ -134,14 +134,15 @@ Public Class EditScreenTests
 
     <Fact>
     Public Sub CancelAsksOnlyAfterAChangeAndEndEndsTheProgram()
+        Dim file As String = Chart.Write("cancel.csv", Chart.SampleLines())
         Ui.Run(Sub()
-                   Dim edit As frmEdit = OpenChart(Chart.Write("cancel.csv", Chart.SampleLines()))
+                   Dim edit As frmEdit = OpenChart(file)
                    edit.CmdBtnCancel.PerformClick()
                    Assert.Empty(Ui.Dialogs)
                    Assert.True(edit.IsDisposed)
                    Assert.True(Menu().Visible)
 
-                   edit = OpenChart(Chart.Write("cancel.csv", Chart.SampleLines()))
+                   edit = OpenChart(file)
                    Dim mainWindow As frmMain = Menu()
                    edit.txtTaisho3.Text = "変更"
                    Ui.Answer(DialogResult.No)
