@@ -185,9 +185,7 @@ Namespace Hos.CnDraw
                     Case "LAYER"
                         Dim name As String = r.Str("name")
                         If name = "" Then Throw r.Bad("レイヤ名がありません")
-                        For Each l As CnLayer In mLayers.List
-                            If l.Name = name Then Throw r.Bad("レイヤ名が重複しています: " & name)
-                        Next
+                        If mLayers.List.Exists(Function(l) l.Name = name) Then Throw r.Bad("レイヤ名が重複しています: " & name)
                         mLayers.List.Add(New CnLayer(name))
                     Case "FIELD"
                         mObjects.List.Add(ReadField(r))
@@ -203,15 +201,11 @@ Namespace Hos.CnDraw
         Private Function ReadField(ByVal r As CnRecord) As CnObject
             Dim name As String = r.Str("name")
             If name = "" Then Throw r.Bad("フィールド名がありません")
-            For Each o As CnObject In mObjects.List
-                If String.Equals(o.Name, name, StringComparison.OrdinalIgnoreCase) Then Throw r.Bad("フィールド名が重複しています: " & name)
-            Next
+            If mObjects.List.Exists(Function(o) String.Equals(o.Name, name, StringComparison.OrdinalIgnoreCase)) Then
+                Throw r.Bad("フィールド名が重複しています: " & name)
+            End If
             Dim layerName As String = r.Str("layer", If(mLayers.List.Count > 0, mLayers.List(0).Name, ""))
-            Dim found As Boolean = False
-            For Each l As CnLayer In mLayers.List
-                If l.Name = layerName Then found = True
-            Next
-            If Not found Then Throw r.Bad("レイヤがありません (LAYER 行を先に書きます): " & layerName)
+            If Not mLayers.List.Exists(Function(l) l.Name = layerName) Then Throw r.Bad("レイヤがありません (LAYER 行を先に書きます): " & layerName)
 
             Dim kind As String = r.Str("kind", "data").ToLowerInvariant()
             Dim field As CnObject

@@ -52,10 +52,6 @@ Namespace Hos.CnDraw
             Add(key, If(value, "1", "0"))
         End Sub
 
-        Public Function Has(ByVal key As String) As Boolean
-            Return mValues.ContainsKey(key)
-        End Function
-
         Public Function Str(ByVal key As String, Optional ByVal def As String = "") As String
             Dim v As String = Nothing
             If mValues.TryGetValue(key, v) Then Return v

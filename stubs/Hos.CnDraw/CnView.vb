@@ -107,7 +107,7 @@ Namespace Hos.CnView
         ''' <summary>Page number (kept only; -1 = all pages, which are always shown).</summary>
         Public Property Page() As Integer = -1
 
-        ''' <summary>Nonzero shows the toolbar (print, smaller, larger).</summary>
+        ''' <summary>Nonzero shows the toolbar (print).</summary>
         Public Property ShowToolBars() As Long
             Get
                 Return mShowToolBars
