@@ -21,14 +21,14 @@ Public Class frmConfig
 
     '===================================================================================
     '処理説明    : 初期処理
-    '関数名      : FrmMain_Load
+    '関数名      : frmConfig_Load
     '引数        : なし
     '戻り値      : なし
     '備考        : なし
     '更新履歴    : ver1.0.0(2009/11/06) タスク結合 ---------------------------------------
     '             :                     新規作成
     '===================================================================================
-    Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Every handler creates the shared function stack if it is missing, because any of them
         ' may run first.
@@ -128,13 +128,13 @@ TRAP_ERROR:
 
     '===================================================================================
     '処理説明    ： プリンタ選択ダイアログ
-    '関数名      ： CmdBtnBrowsePrint_Click 
+    '関数名      ： CmdBtnBrowsePrinter_Click 
     '引数        ：なし
     '戻り値      ： なし
     '備考        ： 
     '更新履歴    ： 
     '===================================================================================
-    Private Sub CmdBtnBrowsePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnBrowsePrinter.Click
+    Private Sub CmdBtnBrowsePrinter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnBrowsePrinter.Click
         Dim lastPrinter As String = ""
         Dim strPrinterName As String
 
@@ -155,7 +155,7 @@ TRAP_ERROR:
         End If
 
         strPrinterName = ""
-        Dim isCnt As Short = CType(goCoRepObj.Wrap_CoGetPrinter(strPrinterName), Short)
+        Call goCoRepObj.Wrap_CoGetPrinter(strPrinterName)
 
         If goCoRepObj.ShowPrinterSetup(strPrinterName) = Hos.CnDraw.Constants.ConDialogResult.ConDialogOK Then
             ' The text box shows the printer read back after the dialog. gcPrinter changes only
@@ -176,13 +176,13 @@ TRAP_ERROR:
 
     '===================================================================================
     '処理説明    ： 印刷プリンタ選択ボタン
-    '関数名      ： CmdBtnPrint_Click
+    '関数名      ： CmdBtnPrinter_Click
     '引数        ： なし
     '戻り値      ： なし
     '備考        ： 
     '更新履歴    ： 
     '===================================================================================
-    Private Sub CmdBtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnPrinter.Click
+    Private Sub CmdBtnPrinter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnPrinter.Click
         If (gblFuncStack Is Nothing) Then
             gblFuncStack = New clsFuncStack
         End If

@@ -20,32 +20,32 @@ Partial Class frmPreview
 	'Windows フォーム デザイナで必要です。
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Public WithEvents Command1 As System.Windows.Forms.Button
+	Public WithEvents cmdClose As System.Windows.Forms.Button
 	'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
 	'変更するには、Windows フォーム デザイナを使用してください。  
 	'コード エディタを使って変更しないでください。
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.Command1 = New System.Windows.Forms.Button()
+        Me.cmdClose = New System.Windows.Forms.Button()
         Me.CrView1 = New Hos.CnView.CnView()
         Me.cmdPrint = New System.Windows.Forms.Button()
         Me.pnlUnder = New System.Windows.Forms.Panel()
         Me.pnlUnder.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Command1
+        'cmdClose
         '
-        Me.Command1.BackColor = System.Drawing.SystemColors.Control
-        Me.Command1.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Command1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Command1.Location = New System.Drawing.Point(95, 4)
-        Me.Command1.Name = "Command1"
-        Me.Command1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Command1.Size = New System.Drawing.Size(89, 24)
-        Me.Command1.TabIndex = 1
-        Me.Command1.Text = "閉じる"
-        Me.Command1.UseVisualStyleBackColor = False
+        Me.cmdClose.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdClose.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdClose.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdClose.Location = New System.Drawing.Point(95, 4)
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdClose.Size = New System.Drawing.Size(89, 24)
+        Me.cmdClose.TabIndex = 1
+        Me.cmdClose.Text = "閉じる"
+        Me.cmdClose.UseVisualStyleBackColor = False
         '
         'CrView1
         '
@@ -93,7 +93,7 @@ Partial Class frmPreview
         'pnlUnder
         '
         Me.pnlUnder.Controls.Add(Me.cmdPrint)
-        Me.pnlUnder.Controls.Add(Me.Command1)
+        Me.pnlUnder.Controls.Add(Me.cmdClose)
         Me.pnlUnder.Location = New System.Drawing.Point(539, 494)
         Me.pnlUnder.Name = "pnlUnder"
         Me.pnlUnder.Size = New System.Drawing.Size(204, 30)
