@@ -103,7 +103,7 @@ Partial Public Class frmEdit
 
         ' The default is 1, so a close by the window button gets the exit prompt. Cancel sets 0
         ' instead.
-        PVT_ENDFLG = 1
+        PVT_ENDFLG = ci_END_Quit
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
         Exit Sub
@@ -231,7 +231,6 @@ catchError:
         Dim i As Long
         Dim haba As Integer
         Dim Height As Integer
-        Dim rowHeight As Integer
 
         Dim Cnt As Integer
         Dim Pic As System.Windows.Forms.PictureBox
@@ -257,7 +256,7 @@ catchError:
                 ElseIf (i = 100) Then
                     .Left = CInt(.Left - .Width / 2)
                 End If
-                .Top = CInt(Height - .Height)
+                .Top = Height - .Height
                 .BringToFront()
             End With
 
@@ -272,7 +271,7 @@ catchError:
                 .BackColor = picVMemoriS.BackColor
                 .Parent = pnlSpd
                 .Left = CInt(haba + PVT_MEMORI_WIDTH * i)
-                .Top = CInt(Height - .Height)
+                .Top = Height - .Height
                 .BringToFront()
             End With
 
@@ -281,7 +280,6 @@ catchError:
 
         '//横軸目盛（大）
         Cnt = 0
-        rowHeight = CInt(FpSpdGraph1_Sheet1.Rows.Item(0).Height)
         For i = 0 To 160
             If (i Mod 10 = 0) Then
                 Pic = New System.Windows.Forms.PictureBox
@@ -289,8 +287,8 @@ catchError:
                     .Size = picHMemoriL.Size
                     .BackColor = picHMemoriL.BackColor
                     .Parent = pnlSpd
-                    .Left = CInt(haba - .Width)
-                    .Top = CInt(Height + Cnt)
+                    .Left = haba - .Width
+                    .Top = Height + Cnt
                     If (i = 160) Then
                         .Top = .Top - 1
                     End If
@@ -313,8 +311,8 @@ catchError:
                     .Size = picHMemoriS.Size
                     .BackColor = picHMemoriS.BackColor
                     .Parent = pnlSpd
-                    .Left = CInt(haba - .Width)
-                    .Top = CInt(Height + Cnt)
+                    .Left = haba - .Width
+                    .Top = Height + Cnt
                     If (i = 160) Then
                         .Top = .Top - 1
                     End If
@@ -334,9 +332,9 @@ catchError:
 #End Region
 
 #Region "EnterキーによりTabと同様の効果をもつ為の関数"
-    '/* 関数名：Form1_KeyDown
+    '/* 関数名：frmEdit_KeyDown
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         '//説明：キー設定を標準のTabキーとは別にすることによって
         '//      TabOrderを動的に設定する。
         '/*	　　MSの推奨は　KeyDown で実装するとの事		   */
@@ -438,7 +436,7 @@ catchError:
         On Error GoTo catchError
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
 
-        PVT_ENDFLG = 0
+        PVT_ENDFLG = ci_END_Cancel
 
         Me.Close()
 
@@ -456,7 +454,7 @@ catchError:
         On Error GoTo catchError
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
 
-        PVT_ENDFLG = 1
+        PVT_ENDFLG = ci_END_Quit
 
         Me.Close()
 
@@ -501,9 +499,6 @@ catchError:
 
 #Region "フォームのクローズイベント"
     Private Sub FrmEdit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim bBlnSave As Boolean
-        bBlnSave = False
-
         On Error GoTo catchError
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
 
@@ -521,7 +516,7 @@ catchError:
 
         '   '//変更が行われていた場合、終了確認を出す
         sMsg = "保存されていないデータがあります。"
-        If (PVT_ENDFLG = 0) Then
+        If (PVT_ENDFLG = ci_END_Cancel) Then
             sMsg = "保存されていないデータがあります。" & vbCrLf & "初期メニュー画面に戻ってもよろしいですか？"
         Else
             sMsg = "終了してもよろしいですか？"
@@ -533,14 +528,14 @@ catchError:
 
         ' Cancel (flag 0) asks only if the data differs from the snapshot. End or any other close
         ' (flag 1) always asks. Both sides of And/Or are evaluated, so Diff runs in every case.
-        If (PVT_ENDFLG = 0 And PVT_DATA.Diff(PVT_DATA2) = True) _
-        Or PVT_ENDFLG = 1 Then
+        If (PVT_ENDFLG = ci_END_Cancel And PVT_DATA.Diff(PVT_DATA2) = True) _
+        Or PVT_ENDFLG = ci_END_Quit Then
             iWork = MsgBox(sMsg, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "診療選択肢評価図描画システム")
         End If
 
 
         If iWork = (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.YesNo) Then
-            If (PVT_ENDFLG = 1) Then
+            If (PVT_ENDFLG = ci_END_Quit) Then
                 ' Set only when End was confirmed. This suppresses the prompt on any form closed
                 ' afterwards.
                 gblQuitFlg = True
@@ -551,7 +546,7 @@ catchError:
         Else    '//「いいえ」を選択（閉じない）
             ' After No the flag returns to 1, so the next close asks about exiting, not about
             ' unsaved data.
-            PVT_ENDFLG = 1
+            PVT_ENDFLG = ci_END_Quit
             e.Cancel = True
         End If
 

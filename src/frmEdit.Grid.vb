@@ -26,18 +26,18 @@ Partial Public Class frmEdit
         ' probability, and then iRieki, iRiekiF and a quoted comment for each of the four tTaisho.
         wcData = wcData & ptData.cHiduke & vbNewLine
         wcData = wcData & mcSetWQuote(ptData.cShoken) & vbNewLine
-        For wlShikkan = 0 To 3
-            wcData = wcData & mcSetWQuote(ptData.tTaishoH.cName(wlShikkan)) & ","
+        For wlTaisho = 0 To 3
+            wcData = wcData & mcSetWQuote(ptData.tTaishoH.cName(wlTaisho)) & ","
         Next
         ' This drops the trailing comma left by the loop.
         wcData = Microsoft.VisualBasic.Left(wcData, Len(wcData) - 1) & vbNewLine
-        For wlTaisho = 0 To 4
-            wcData = wcData & mcSetWQuote(ptData.tShikkanH.cName(wlTaisho)) & ","
-            wcData = wcData & ptData.tShikkanH.dPerc(wlTaisho) & ","
-            For wlShikkan = 0 To 3
-                wcData = wcData & ptData.tShikkan(wlTaisho).iRieki(wlShikkan) & ","
-                wcData = wcData & ptData.tShikkan(wlTaisho).iRiekiF(wlShikkan) & ","
-                wcData = wcData & mcSetWQuote(ptData.tShikkan(wlTaisho).cComment(wlShikkan)) & ","
+        For wlShikkan = 0 To 4
+            wcData = wcData & mcSetWQuote(ptData.tShikkanH.cName(wlShikkan)) & ","
+            wcData = wcData & ptData.tShikkanH.dPerc(wlShikkan) & ","
+            For wlTaisho = 0 To 3
+                wcData = wcData & ptData.tShikkan(wlShikkan).iRieki(wlTaisho) & ","
+                wcData = wcData & ptData.tShikkan(wlShikkan).iRiekiF(wlTaisho) & ","
+                wcData = wcData & mcSetWQuote(ptData.tShikkan(wlShikkan).cComment(wlTaisho)) & ","
             Next
             wcData = Microsoft.VisualBasic.Left(wcData, Len(wcData) - 1) & vbNewLine
         Next
@@ -67,9 +67,8 @@ Partial Public Class frmEdit
     End Function
 
     Private Function mcSetWQuote(ByVal pcStr As String) As String
-        Dim wcStr As String = ""
+        Dim wcStr As String = pcStr
 
-        wcStr = pcStr
         ' Embedded double quotes are removed rather than escaped, so a quoted field never contains
         ' a quote.
         wcStr = """" & Replace(wcStr, """", "") & """"
@@ -84,7 +83,7 @@ Partial Public Class frmEdit
 
 
 #Region "SPREAD操作"
-    Private Sub FpSpdGraph_CellClick(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles FpSpdGraph1.CellClick
+    Private Sub FpSpdGraph1_CellClick(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles FpSpdGraph1.CellClick
         If gblFuncStack Is Nothing Then
             gblFuncStack = New clsFuncStack
         End If
@@ -148,7 +147,7 @@ ErrTrap:
 
         Dim wlRow As Long
         Dim wlCol As Long
-        Dim wlShikkan As Long
+        Dim wlBand As Long
         Dim wlTaisho As Long
         Dim wlValue As Long
 
@@ -159,14 +158,14 @@ ErrTrap:
         ' error path.
         FpSpdGraph1.SuspendLayout()
 
-        For wlShikkan = 0 To 3
+        For wlBand = 0 To 3
             ' The sheet stacks four 40-row bands, one per tTaisho index, and each column is one
             ' tShikkan index. In a band, the upper 20 rows set iRieki and the lower 20 set
             ' iRiekiF. A row outside every band changes nothing, and wlTaisho stays 0.
-            If (wlShikkan * 40 <= wlRow And wlRow < (wlShikkan + 1) * 40) Then
-                wlTaisho = wlShikkan
-                wlValue = (wlShikkan + 1) * 40 - 20
-                If (wlShikkan * 40 <= wlRow And wlRow < wlValue) Then
+            If (wlBand * 40 <= wlRow And wlRow < (wlBand + 1) * 40) Then
+                wlTaisho = wlBand
+                wlValue = (wlBand + 1) * 40 - 20
+                If (wlBand * 40 <= wlRow And wlRow < wlValue) Then
                     ' Distance from the band centre gives 1 to 20. For example, in band 0 the
                     ' centre is row 20, so clicking row 15 sets 5.
                     wlValue = wlValue - wlRow
@@ -186,7 +185,7 @@ ErrTrap:
         Next
 
         '現在のデータにて、利益の差異を再計算
-        mRedrawRirekiGraphPara(wlCol, wlTaisho)
+        mRedrawRiekiGraphPara(wlCol, wlTaisho)
         mRedrawParam()
         mRedrawSa()
 
@@ -206,7 +205,7 @@ ErrTrap:
 
             For wlShikkan = 0 To 4
                 For wlTaisho = 0 To 3
-                    mRedrawRirekiGraphPara(wlShikkan, wlTaisho)
+                    mRedrawRiekiGraphPara(wlShikkan, wlTaisho)
                 Next
             Next
 
@@ -215,39 +214,34 @@ ErrTrap:
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, False)
     End Sub
 
-    Private Sub mRedrawRirekiGraphPara(ByVal plShikkan As Long, ByVal plTaisho As Long)
+    Private Sub mRedrawRiekiGraphPara(ByVal plShikkan As Long, ByVal plTaisho As Long)
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, False)
 
         With FpSpdGraph1_Sheet1
 
             Dim wlRiekiTmp As Long
-            Dim wlShikkan As Long
-            Dim wlTaisho As Long
             Dim wlCenterRow As Long
-
-            wlShikkan = plShikkan
-            wlTaisho = plTaisho
 
             ' The centre row is where the band's benefit and harm halves meet. Band 0 gives 20 and
             ' band 3 gives 140.
-            wlCenterRow = (wlTaisho + 1) * 40 - 40 / 2
+            wlCenterRow = (plTaisho + 1) * 40 - 40 / 2
 
-            wlRiekiTmp = PVT_DATA.tShikkan(wlShikkan).iRieki(wlTaisho)
+            wlRiekiTmp = PVT_DATA.tShikkan(plShikkan).iRieki(plTaisho)
             ' The half is painted white before the bar is drawn, so a shorter value leaves no
             ' stale colour from the previous one.
-            .Cells(wlCenterRow - 40 / 2, wlShikkan, wlCenterRow - wlRiekiTmp, wlShikkan).BackColor = System.Drawing.Color.White
+            .Cells(wlCenterRow - 40 / 2, plShikkan, wlCenterRow - wlRiekiTmp, plShikkan).BackColor = System.Drawing.Color.White
             If (wlRiekiTmp > 0) Then
                 ' For example, iRieki 5 in band 0 colours rows 15 to 19, growing upward from the
                 ' centre.
-                .Cells(wlCenterRow - wlRiekiTmp, wlShikkan, wlCenterRow - 1, wlShikkan).BackColor = System.Drawing.Color.FromArgb(CType(102, Byte), CType(102, Byte), CType(255, Byte))
+                .Cells(wlCenterRow - wlRiekiTmp, plShikkan, wlCenterRow - 1, plShikkan).BackColor = System.Drawing.Color.FromArgb(102, 102, 255)
             End If
 
-            wlRiekiTmp = PVT_DATA.tShikkan(wlShikkan).iRiekiF(wlTaisho)
-            .Cells(wlCenterRow, wlShikkan, wlCenterRow + 40 / 2 - 1, wlShikkan).BackColor = System.Drawing.Color.White
+            wlRiekiTmp = PVT_DATA.tShikkan(plShikkan).iRiekiF(plTaisho)
+            .Cells(wlCenterRow, plShikkan, wlCenterRow + 40 / 2 - 1, plShikkan).BackColor = System.Drawing.Color.White
             If (wlRiekiTmp > 0) Then
                 ' For example, iRiekiF 5 in band 0 colours rows 20 to 24, growing downward from
                 ' the centre.
-                .Cells(wlCenterRow, wlShikkan, wlCenterRow + wlRiekiTmp - 1, wlShikkan).BackColor = System.Drawing.Color.FromArgb(CType(255, Byte), CType(51, Byte), CType(51, Byte))
+                .Cells(wlCenterRow, plShikkan, wlCenterRow + wlRiekiTmp - 1, plShikkan).BackColor = System.Drawing.Color.FromArgb(255, 51, 51)
             End If
 
         End With
@@ -392,7 +386,7 @@ ErrTrap:
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, False)
     End Sub
 
-    Private Sub FpSpdGraph_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ColumnWidthChangedEventArgs) Handles FpSpdGraph1.ColumnWidthChanged
+    Private Sub FpSpdGraph1_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ColumnWidthChangedEventArgs) Handles FpSpdGraph1.ColumnWidthChanged
         If gblFuncStack Is Nothing Then
             gblFuncStack = New clsFuncStack
         End If
@@ -402,12 +396,8 @@ ErrTrap:
         ' This skips width changes made while the code itself is setting widths.
         If PVT_COLUMN_EVENT_STOP = True Then Exit Sub
 
-        Dim wlRetCol As Integer
-
         ' Only the first changed column is handled.
-        wlRetCol = CType(e.ColumnList(0).FirstColumn, Integer)
-
-        FpSpdGraph_ColumnWidthChangedEvent(wlRetCol)
+        FpSpdGraph_ColumnWidthChangedEvent(e.ColumnList(0).FirstColumn)
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
         Exit Sub
@@ -502,9 +492,8 @@ ErrTrap:
 #End Region
 
 #Region "値変更"
-    Private Sub TxtBoxRieki_KeyDownEvent(ByVal sender As Object, ByVal EventArgs As KeyEventArgs)
-        Dim KeyCode As Short = EventArgs.KeyCode
-        Dim Shift As Short = EventArgs.KeyData \ &H10000
+    Private Sub TxtBoxRieki_KeyDownEvent(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Dim KeyCode As Short = e.KeyCode
 
         If gblFuncStack Is Nothing Then
             gblFuncStack = New clsFuncStack
@@ -513,7 +502,7 @@ ErrTrap:
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
 
         ' Enter commits the value the same way as leaving the box.
-        If KeyCode = 13 Then Call TxtBoxRieki_LeaveEvent(sender, New System.EventArgs)
+        If KeyCode = Keys.Return Then Call TxtBoxRieki_LeaveEvent(sender, New System.EventArgs)
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
         Exit Sub
@@ -529,27 +518,24 @@ ErrTrap:
         On Error GoTo ErrTrap
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
 
-        Dim wiChkVal As Short
-        Dim wcValIndex As String
+        Dim wcVal As String
 
         Dim wlTaisho As Long
         Dim wlShikkan As Long
         Dim wblFurieki As Boolean
 
-        wiChkVal = giCheckValRange(sender)
+        Call giCheckValRange(sender)
         ' The normalised text is written back to the box, so the display matches the stored value.
-        wcValIndex = gcChgVal(CStr(sender.Text))
-        sender.Text = wcValIndex
+        wcVal = gcChgVal(CStr(sender.Text))
+        sender.Text = wcVal
 
-        ' The arguments bind by position, so wlTaisho receives tag field 6 and wlShikkan receives
-        ' tag field 5. That is why tShikkan is indexed by field 6 and iRieki by field 5 below.
-        Call mGetValIndex(sender, wlTaisho, wlShikkan, wblFurieki)
+        Call mGetValIndex(sender, wlShikkan, wlTaisho, wblFurieki)
 
-        With PVT_DATA.tShikkan(wlTaisho)
+        With PVT_DATA.tShikkan(wlShikkan)
             If wblFurieki = True Then
-                .iRiekiF(wlShikkan) = Val(wcValIndex)
+                .iRiekiF(wlTaisho) = Val(wcVal)
             Else
-                .iRieki(wlShikkan) = Val(wcValIndex)
+                .iRieki(wlTaisho) = Val(wcVal)
             End If
         End With
 
@@ -639,9 +625,8 @@ ErrTrap:
         gblFuncStack.DispError("", True)
     End Sub
 
-    Private Sub TxtBoxShindan_KeyDownEvent(ByVal sender As Object, ByVal EventArgs As KeyEventArgs)
-        Dim KeyCode As Short = EventArgs.KeyCode
-        Dim Shift As Short = EventArgs.KeyData \ &H10000
+    Private Sub TxtBoxShindan_KeyDownEvent(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Dim KeyCode As Short = e.KeyCode
 
         If gblFuncStack Is Nothing Then
             gblFuncStack = New clsFuncStack
@@ -650,7 +635,7 @@ ErrTrap:
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
 
         ' Enter commits the value the same way as leaving the box.
-        If KeyCode = 13 Then Call TxtBoxShindan_LeaveEvent(sender, New System.EventArgs)
+        If KeyCode = Keys.Return Then Call TxtBoxShindan_LeaveEvent(sender, New System.EventArgs)
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, True)
         Exit Sub

@@ -72,7 +72,7 @@ Partial Class frmEdit
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents PictureBox16 As System.Windows.Forms.PictureBox
     Friend WithEvents picVMemoriS As System.Windows.Forms.PictureBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents CmdBtnCopyForm As System.Windows.Forms.Button
     Friend WithEvents picHMemoriS As System.Windows.Forms.PictureBox
     Friend WithEvents picHMemoriL As System.Windows.Forms.PictureBox
     Friend WithEvents pnlMain As System.Windows.Forms.Panel

@@ -12,11 +12,7 @@ Partial Public Class frmEdit
 		Dim lIndex As Long '添え字
 		Dim cWork As String
 		
-		Dim iIndex As Long
 		Dim dAllPercent As Double
-		Dim dPercent As Double
-		Dim cMex As String
-		Dim iparam As Short
 		Dim lWidth As Long
 		Dim lWideColum As Long
 		Dim i As Long
@@ -31,7 +27,7 @@ Partial Public Class frmEdit
 		
 		Call mGetShindanIndex(sender, lIndex)
 		
-		iparam = giCheckValRange(sender)
+		Call giCheckValRange(sender)
 		
 		cWork = gcChgVal(CStr(sender.Text))
 
@@ -106,14 +102,10 @@ vberrhandle:
         gblFuncStack.DispError("", True)
     End Sub
 
-    Private Sub TxtBoxShikkanName_KeyDownEvent(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.KeyEventArgs) 
+    Private Sub TxtBoxShikkanName_KeyDownEvent(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) 
         Dim KeyCode As Short
-        Dim Shift As Short
 
-        KeyCode = EventArgs.KeyCode
-        ' The modifier bits sit above the low 16 bits of KeyData, so dividing by &H10000 gives 1
-        ' for Shift, 2 for Control and 4 for Alt.
-        Shift = EventArgs.KeyData \ &H10000
+        KeyCode = e.KeyCode
 
         If gblFuncStack Is Nothing Then
             gblFuncStack = New clsFuncStack
@@ -134,10 +126,8 @@ vberrhandle:
         gblFuncStack.DispError("", True)
 	End Sub
 	
-	Private Sub TxtBoxShikkanName_LeaveEvent(ByVal sender As Object, ByVal EventArgs As EventArgs)
+	Private Sub TxtBoxShikkanName_LeaveEvent(ByVal sender As Object, ByVal e As EventArgs)
 		Dim lIndex As Long '添え字
-		
-		Dim Index As Long = 0
 		
 		If gblFuncStack Is Nothing Then
 			gblFuncStack = New clsFuncStack
@@ -149,7 +139,7 @@ vberrhandle:
 		
 		' The item index comes from the first field of the box's Tag.
 		lIndex = Val(gcMidDelim(sender.Tag, 1))
-		PVT_DATA.tShikkanH.cName(lIndex) = CType(sender.Text, String) 
+		PVT_DATA.tShikkanH.cName(lIndex) = sender.Text
 		
 		Call mRedrawShikkan()
 
@@ -159,11 +149,7 @@ vberrhandle:
         gblFuncStack.DispError("", True)
 	End Sub
 	
-	Private Sub TxtBoxShikkanName_KeyPressEvent(ByVal sender As Object, ByVal EventArgs As System.Windows.Forms.KeyPressEventArgs) 
-		Dim KeyAscii As Short
-		
-		KeyAscii = Asc(EventArgs.KeyChar)
-		
+	Private Sub TxtBoxShikkanName_KeyPressEvent(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) 
 		If gblFuncStack Is Nothing Then
 			gblFuncStack = New clsFuncStack
 		End If
@@ -180,7 +166,7 @@ vberrhandle:
 	End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnCopyForm.Click
         Call gCopyDataFile()
     End Sub
 End Class

@@ -240,7 +240,7 @@ Partial Class frmEdit
         Me.txtComment4E = New System.Windows.Forms.TextBox
         Me.Label32 = New System.Windows.Forms.Label
         Me.PictureBox16 = New System.Windows.Forms.PictureBox
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.CmdBtnCopyForm = New System.Windows.Forms.Button
         Me.picHMemoriS = New System.Windows.Forms.PictureBox
         Me.picHMemoriL = New System.Windows.Forms.PictureBox
         Me.pnlMain = New System.Windows.Forms.Panel
@@ -2726,16 +2726,16 @@ Partial Class frmEdit
         Me.PictureBox16.TabIndex = 123
         Me.PictureBox16.TabStop = False
         '
-        'Button1
+        'CmdBtnCopyForm
         '
-        Me.Button1.Location = New System.Drawing.Point(744, 19)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(120, 32)
-        Me.Button1.TabIndex = 122
-        Me.Button1.Text = "帳票コピー"
-        Me.Button1.UseVisualStyleBackColor = True
-        Me.Button1.Visible = False
+        Me.CmdBtnCopyForm.Location = New System.Drawing.Point(744, 19)
+        Me.CmdBtnCopyForm.Margin = New System.Windows.Forms.Padding(4)
+        Me.CmdBtnCopyForm.Name = "CmdBtnCopyForm"
+        Me.CmdBtnCopyForm.Size = New System.Drawing.Size(120, 32)
+        Me.CmdBtnCopyForm.TabIndex = 122
+        Me.CmdBtnCopyForm.Text = "帳票コピー"
+        Me.CmdBtnCopyForm.UseVisualStyleBackColor = True
+        Me.CmdBtnCopyForm.Visible = False
         '
         'picHMemoriS
         '
@@ -2765,7 +2765,7 @@ Partial Class frmEdit
         Me.pnlMain.Controls.Add(Me.picHMemoriS)
         Me.pnlMain.Controls.Add(Me.Label01)
         Me.pnlMain.Controls.Add(Me.picHMemoriL)
-        Me.pnlMain.Controls.Add(Me.Button1)
+        Me.pnlMain.Controls.Add(Me.CmdBtnCopyForm)
         Me.pnlMain.Controls.Add(Me.picVMemoriS)
         Me.pnlMain.Controls.Add(Me.pnlComment4)
         Me.pnlMain.Controls.Add(Me.pnlComment3)

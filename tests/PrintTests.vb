@@ -34,7 +34,7 @@ Public Class PrintTests
                    Assert.Contains("text=手術", page(1))
                    Assert.DoesNotContain("text=5.20", page(1))
 
-                   preview.Command1.PerformClick()
+                   preview.cmdClose.PerformClick()
                    Assert.True(preview.IsDisposed)
                    Assert.True(edit.Visible)
                End Sub)
@@ -56,7 +56,7 @@ Public Class PrintTests
                    Assert.Contains(message, Ui.Dialogs(0))
                    Assert.Contains(trace, Ui.Dialogs(0))
 
-                   Raise(edit.Button1, "OnClick", EventArgs.Empty)
+                   Raise(edit.CmdBtnCopyForm, "OnClick", EventArgs.Empty)
                    edit.CmdBtnPrint.PerformClick()
                    Assert.Equal(2, Pages(Opened(Of frmPreview)().CrView1.DocumentFileName).Length)
                End Sub)
