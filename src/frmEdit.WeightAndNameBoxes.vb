@@ -166,7 +166,7 @@ vberrhandle:
 	End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnCopyForm.Click
+    Private Sub CmdBtnCopyForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdBtnCopyForm.Click
         Call gCopyDataFile()
     End Sub
 End Class

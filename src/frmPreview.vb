@@ -16,7 +16,7 @@ Friend Class frmPreview
 		PVT_DATA = ptData
 	End Sub
 	
-	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
+	Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
 		Me.Close()
 	End Sub
 	
