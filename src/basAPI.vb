@@ -40,7 +40,7 @@ Module basAPI
     Public Function gcReadIniData(ByVal pcFileName As String, ByVal pblErrTrap As Boolean, _
         ByVal pcSec As String, ByVal pcKey As String, Optional ByVal pcDef As String = "") As String
 
-        Const FUNC_NAME As String = "gcGetIniData"
+        Const FUNC_NAME As String = "gcReadIniData"
 
         Dim lcRet As String
         Dim lcPath As String
@@ -108,7 +108,7 @@ DispError:
     'pcVal       : 設定する値
     Public Function gblWriteIniData(ByVal pcFileName As String, ByVal pblErrTrap As Boolean, _
         ByVal pcSec As String, ByVal pcKey As String, ByVal pcVal As String) As Boolean
-        Const FUNC_NAME As String = "gcWriteIniData"
+        Const FUNC_NAME As String = "gblWriteIniData"
 
         Dim lcPath As String
         Dim lcRoot As String

@@ -159,22 +159,21 @@ Module basCommon
     ''' <remarks></remarks>
     Public Function strform(ByRef argV As Double, ByRef FSIZE As Short, ByRef Num As Short) As String
 
-        Dim argX As Double = argV
         Dim fstr As String
         Dim Buff As String
         If Num = 0 Then
             fstr = "0"
         Else
             ' Num 2 gives "#0.00", so 0.5 shows as "0.50" with at least one integer digit.
-            fstr = "#0." & New String("0"c, CInt(Num))
+            fstr = "#0." & New String("0"c, Num)
         End If
-        Buff = Format$(argX, fstr) ' 表示書式設定
+        Buff = Format$(argV, fstr) ' 表示書式設定
 
         ' If the formatted text, sign included, is wider than FSIZE, the whole field becomes
         ' asterisks; e.g. 123.456 with FSIZE 5 and Num 2 formats to "123.46" (6 chars) and returns
         ' "*****".
         If Len(Buff) > FSIZE Then
-            Buff = New String("*"c, CInt(FSIZE))
+            Buff = New String("*"c, FSIZE)
         End If
         strform = Buff
     End Function
@@ -194,7 +193,6 @@ Module basCommon
         Dim llRowPos As Long
 
         Dim lblRet2 As Boolean = False
-        Dim lsData As String
         Dim lastLayer As Long
 
         Dim tFile As tRowData
@@ -206,7 +204,6 @@ Module basCommon
 
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod().Name)
 
-        lsData = ""
 
         lblRet = gblReadCSVFile(psPath, tFile)
 
@@ -229,7 +226,7 @@ Module basCommon
             llRowPos = llRowPos + 1
 
             'ファイルの２行目を読み込んで分割
-            Call mblSplitData(tFile.cReadRow(1), lcWork, lastLayer)
+            Call mSplitData(tFile.cReadRow(1), lcWork, lastLayer)
 
             '所見をセット
 
@@ -238,7 +235,7 @@ Module basCommon
             llRowPos = llRowPos + 1
 
             'ファイルの３行目を読み込んで分割
-            Call mblSplitData(tFile.cReadRow(llRowPos), lcWork, lastLayer)
+            Call mSplitData(tFile.cReadRow(llRowPos), lcWork, lastLayer)
 
             If lastLayer <> 4 Then
                 ' llRowPos is zero-based, so the message shows the row number counted from 1.
@@ -256,7 +253,7 @@ Module basCommon
             llRowPos = llRowPos + 1
             '中項目リスト開始　行ごとに読込(繰り返し)
             For llRowCnt = 0 To 4
-                Call mblSplitData(tFile.cReadRow(llRowPos), lcWork, lastLayer)
+                Call mSplitData(tFile.cReadRow(llRowPos), lcWork, lastLayer)
 
                 ' Field 0 is the name, field 1 the percentage, and fields 2 to 13 four triplets of
                 ' value, flag and comment.
@@ -318,14 +315,14 @@ ReadEnd:
     '
     'pcPath     ：選択パス
     'pblIsFolder：フォルダ選択する場合、TRUE
-    Function gblIsRoot(ByVal pcPath As String, ByVal pblIsFolder As Boolean) As Boolean
-        Const FUNC_NAME As String = "gblIsRoot"
+    Function gblIsNotRoot(ByVal pcPath As String, ByVal pblIsFolder As Boolean) As Boolean
+        Const FUNC_NAME As String = "gblIsNotRoot"
 
         Dim lcDir As String
 
         gblFuncStack.StartFunc(MODULE_NAME, FUNC_NAME)
 
-        gblIsRoot = True
+        gblIsNotRoot = True
 
         If pblIsFolder Then
 
@@ -338,12 +335,12 @@ ReadEnd:
         End If
 
         'ディレクトリ名が「C:\」のように選択された場合
-        gblIsRoot = True
+        gblIsNotRoot = True
         ' Only a three-character drive root such as "C:\" matches; a UNC share root is not caught.
         If Len(lcDir) = 3 And Right$(lcDir, 2) = ":\" Then
 
             Call MsgBox("「C:\」等の、ドライブ直下のフォルダ・ファイルを" & vbCrLf & "選択することはできません。", vbExclamation, "診療選択肢評価図描画システム")
-            gblIsRoot = False
+            gblIsNotRoot = False
 
         End If
 
@@ -357,9 +354,9 @@ ReadEnd:
     'pcStr       : カンマ区切りの文字列
     'phcRet      : 分割結果の文字列に使われる配列
     'piColCnt    : データの数
-    Private Sub mblSplitData(ByVal pcStr As String, ByRef phcRet() As String, ByRef piColCnt As Long)
+    Private Sub mSplitData(ByVal pcStr As String, ByRef phcRet() As String, ByRef piColCnt As Long)
 
-        Const FUNC_NAME As String = "mblSplitData"
+        Const FUNC_NAME As String = "mSplitData"
 
         Dim lcCh As String
         Dim lcTmp As String
@@ -516,8 +513,8 @@ ReadEnd:
 
             ldNum = lcBuf2
 
-            olNumb = 1 : slDigit = CShort(CDbl(gcMidDelim(lcTag, olNumb)))
-            olNumb = 2 : slDcmlP = CShort(CDbl(gcMidDelim(lcTag, olNumb)))
+            olNumb = 1 : slDigit = CShort(gcMidDelim(lcTag, olNumb))
+            olNumb = 2 : slDcmlP = CShort(gcMidDelim(lcTag, olNumb))
             ' Width is both parts plus one for the point: "3,1" gives 5, room for "100.0".
             olNumb = slDigit + slDcmlP + 1
             ' Rounds to slDcmlP decimals before the range test, so the bounds are compared against
@@ -547,8 +544,8 @@ ReadEnd:
     '
     '   機能      : 入力された値が数字であるかをチェック
     '
-    'pcAvarX  : 入力された値
-    Public Function gcChgVal(ByRef pcAvarX As String) As String
+    'pcInput  : 入力された値
+    Public Function gcChgVal(ByRef pcInput As String) As String
         Dim lcVal As String
         Dim lcWk As String
         Dim llPosi As Integer
@@ -560,7 +557,7 @@ ReadEnd:
         llMnus = 0
         llDcmlP = 0
         lcVal = ""
-        lcWk = Trim(pcAvarX)
+        lcWk = Trim(pcInput)
         ' A sign anywhere but first turns the whole input into "0"; e.g. "12-3" gives "0" while
         ' "-12" passes.
         If InStr(lcWk, "-") > 1 Or InStr(lcWk, "+") > 1 Then

@@ -87,8 +87,8 @@ TRAP_ERROR:
             'フォルダパス取得
             strFoldPath = Fold.SelectedPath
 
-            ' The text box keeps its previous path unless gblIsRoot accepts the selection.
-            If (gblIsRoot(strFoldPath, True) = True) Then
+            ' The text box keeps its previous path unless gblIsNotRoot accepts the selection.
+            If (gblIsNotRoot(strFoldPath, True) = True) Then
                 '全ての条件が正しい場合
                 TxtBoxFolder.Text = strFoldPath
             End If

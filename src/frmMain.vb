@@ -137,9 +137,9 @@ ErrHandle:
         oDialog.Title = "ファイルを開く"
         '''''ファイルを開く場合
         If oDialog.ShowDialog = DialogResult.OK Then
-            ' A chosen file is taken only when gblIsRoot returns True; otherwise the text box
+            ' A chosen file is taken only when gblIsNotRoot returns True; otherwise the text box
             ' keeps its previous value.
-            If gblIsRoot(oDialog.FileName, False) = True Then
+            If gblIsNotRoot(oDialog.FileName, False) = True Then
                 TxtBoxFileName.Text = oDialog.FileName
             End If
         End If
