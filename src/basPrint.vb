@@ -103,17 +103,14 @@ ExceptionCatch:
         goCoRepObj.Wrap_ExceptionTerm(WorkBuffer(0))
         Exit Function
     End Function
-    Public Sub gFrmPreviewActivate(ByRef poPrnDialog As Object)
+    Public Sub gFrmPreviewActivate(ByRef poFrmPreview As Object)
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, Constants.vbTrue)
 
-        Dim oFrmPreview As Object   'プレビューフォーム
-
-        oFrmPreview = poPrnDialog
-        If Not oFrmPreview Is Nothing Then
-            oFrmPreview.Show()
-            oFrmPreview.Activate()
+        If Not poFrmPreview Is Nothing Then
+            poFrmPreview.Show()
+            poFrmPreview.Activate()
             'プレビューの見栄えの調節
-            oFrmPreview.FormActivate()
+            poFrmPreview.FormActivate()
         End If
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, Constants.vbTrue)
@@ -140,9 +137,9 @@ ExceptionCatch:
                 If piPrintStatus = 2 Then
                     lAnswer = MsgBox("出力したPDFファイルを表示しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, pcPrnDialogTitle)
                 End If
-                ' 6 is the Yes answer. For a status above 2 no question is asked, lAnswer stays 0
-                ' and the file is not opened.
-                If lAnswer = 6 Then
+                ' For a status above 2 no question is asked, lAnswer stays 0 and the file is not
+                ' opened.
+                If lAnswer = MsgBoxResult.Yes Then
                     ' Opens the PDF with the application the system associates with it.
                     System.Diagnostics.Process.Start(pcTempFile)
                 End If
@@ -205,7 +202,6 @@ ExceptionCatch:
         iRet = goCoRepObj.Wrap_CoSetFont(400, 400, 4, 0, 0, WorkBuffer(0))  '0.01pt単位  'フォント指定
 
         Dim i As Long, cData As String
-        Dim dRiekiPara As Boolean
         Dim dData As basType.tEditData
 
         '(1)データレイヤ印字
@@ -266,11 +262,10 @@ INT_ERR:
     '診療科グループグラフ
     Private Function mDrawValue(ByRef ptData As basType.tEditData) As Short
         Dim iRet As Short
-        Dim dMoveTop As Short
         Dim cData As String
         Dim i As Long, j As Long
-        Dim riek As Double
-        Dim riekF As Double
+        Dim dRieki As Double
+        Dim dFuRieki As Double
 
         cData = ""
 
@@ -296,15 +291,15 @@ INT_ERR:
 
         For j = 0 To 3
             '利益
-            riek = gdCalcRiekiPara(ptData, j, False)
-            cData = strform(riek, 5, 2)
+            dRieki = gdCalcRiekiPara(ptData, j, False)
+            cData = strform(dRieki, 5, 2)
             iRet = goCoRepObj.Wrap_CoPrintDataField(("txtTaishoR" & CStr(j + 1)), cData, WorkBuffer(0))
             '不利益
-            riekF = gdCalcRiekiPara(ptData, j, True)
-            cData = strform(riekF, 5, 2)
+            dFuRieki = gdCalcRiekiPara(ptData, j, True)
+            cData = strform(dFuRieki, 5, 2)
             iRet = goCoRepObj.Wrap_CoPrintDataField(("txtTaishoF" & CStr(j + 1)), cData, WorkBuffer(0))
             '差
-            cData = strform(riek - riekF, 6, 2) & " "
+            cData = strform(dRieki - dFuRieki, 6, 2) & " "
             iRet = goCoRepObj.Wrap_CoPrintDataField(("txtTaishoSa" & CStr(j + 1)), cData, WorkBuffer(0))
         Next
 
@@ -487,11 +482,9 @@ INT_ERR:
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
 
         Dim dTemp As Double
-        Dim dKakuri As Double
         Dim i As Long
 
         dTemp = 0#
-        dKakuri = 0#
         ' Weighted sum over the five groups for option plTaisho. With weights of 0.2 each and
         ' scores 10, 5, 0, 0, 5, the result is 4.
         For i = 0 To 4
@@ -501,19 +494,15 @@ INT_ERR:
                 dTemp = dTemp + ptData.tShikkan(i).iRiekiF(plTaisho) * ptData.tShikkanH.dPerc(i)
             End If
         Next
-        dKakuri = dTemp
 
         gblFuncStack.ExitFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
 
-        Return dKakuri
+        Return dTemp
     End Function
 
     ''' <summary>CFXファイルの切り替え</summary>
     Public Function miChangeForm(ByRef pcCFXFile As String) As Short
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
-
-        Dim lTop As Short
-        Dim cObjItem As String
 
         Dim iRet As Short             ' 関数戻り値
         Dim strFormPath As String     ' FORMのパス格納用
@@ -524,12 +513,10 @@ INT_ERR:
         strFormPath = clsDataPath.UserAppDataPath & "\" & pcCFXFile
         iRet = goCoRepObj.Wrap_CoChangeForm(strFormPath, WorkBuffer(0))
 
-        lTop = PVTtop
         ' Setting 9 receives the top calibration saved by Prn_Initialize, so Prn_Initialize must
         ' run first.
-        iRet = goCoRepObj.Wrap_CoSetLong(9, lTop, WorkBuffer(0))
-        cObjItem = ""
-        iRet = goCoRepObj.Wrap_CoPrintForm(cObjItem, WorkBuffer(0))
+        iRet = goCoRepObj.Wrap_CoSetLong(9, PVTtop, WorkBuffer(0))
+        iRet = goCoRepObj.Wrap_CoPrintForm("", WorkBuffer(0))
 
         miChangeForm = iRet
 
@@ -540,18 +527,18 @@ INT_ERR:
     Private Function Prn_Initialize(ByRef pcCFXFile As String) As Short
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
 
-        Dim cBaseYear As Integer
-        Dim cTMY As Integer
+        Dim lHwnd As Integer
+        Dim lHdc As Integer
         Dim iCalLeft As Short
         Dim iCalTop As Short
         Dim lLeft As Integer
         Dim lTop As Integer
-        Dim lMemo1 As Integer
-        Dim lMemo2 As Integer
+        Dim lSx As Integer
+        Dim lSy As Integer
         Dim iRet As Short             ' 関数戻り値
         Dim lPrnStatus As Integer     ' 印刷ステータス
         Dim cFormPath As String     ' FORMのパス格納用
-        Dim FltKbn As Integer
+        Dim lFHeight As Integer
 
         iRet = 0
 
@@ -559,11 +546,10 @@ INT_ERR:
         iCalTop = 4
         iCalLeft = 7
 
-        'システム日付の和暦基準年設定
-        cBaseYear = 0
-        cTMY = 0
+        lHwnd = 0
+        lHdc = 0
 
-        Dim lProgressValue As Integer = 100
+        Dim lScale As Integer = 100
 
         '基になるFORMファイルを決定する
         lPrnStatus = glGetPrintStatus(PVTPrintStatus)
@@ -576,10 +562,10 @@ INT_ERR:
         PVTleft = lLeft
         PVTtop = lTop
 
-        lMemo1 = 0
-        lMemo2 = 0
-        Dim lProgress As Integer = 0
-        FltKbn = 0
+        lSx = 0
+        lSy = 0
+        Dim lFWidth As Integer = 0
+        lFHeight = 0
 
         '帳票フォームファイルのパスを作成
         cFormPath = clsDataPath.UserAppDataPath & "\" & pcCFXFile
@@ -595,7 +581,7 @@ INT_ERR:
             ' overwritten.
             iRet = goCoRepObj.Wrap_CoSetPrinterDriver(1, WorkBuffer(0))
 
-            iRet = goCoRepObj.Wrap_CoINITNAME(cBaseYear, cTMY, lPrnStatus, lProgressValue, lLeft, lTop, lMemo1, lMemo2, lProgress, FltKbn, cFormPath, cOutPath, WorkBuffer(0), "診療選択肢評価図")
+            iRet = goCoRepObj.Wrap_CoINITNAME(lHwnd, lHdc, lPrnStatus, lScale, lLeft, lTop, lSx, lSy, lFWidth, lFHeight, cFormPath, cOutPath, WorkBuffer(0), "診療選択肢評価図")
 
             iRet = goCoRepObj.Wrap_CoSetLong(2, 60, WorkBuffer(0))
             iRet = goCoRepObj.Wrap_CoSetLong(4, 1, WorkBuffer(0))
@@ -666,27 +652,27 @@ INT_ERR:
             poForm.Activate()    '対象となる親FORMを指定する
 
             'Saveダイアログ設定
-            Dim lDialogOpen As New System.Windows.Forms.SaveFileDialog()
+            Dim oSaveDialog As New System.Windows.Forms.SaveFileDialog()
 
             ' The title and PDF filter are set only for status 2; higher statuses get a bare
             ' dialog.
             If piPrintStatus = 2 Then
-                lDialogOpen.Title = "PDF出力"
-                lDialogOpen.FileName = pcPDFTitle & ".pdf"
-                lDialogOpen.Filter = "PDF ﾃﾞｰﾀ (*.pdf)|*.pdf"
+                oSaveDialog.Title = "PDF出力"
+                oSaveDialog.FileName = pcPDFTitle & ".pdf"
+                oSaveDialog.Filter = "PDF ﾃﾞｰﾀ (*.pdf)|*.pdf"
             End If
 
-            lDialogOpen.FilterIndex = 1
-            lDialogOpen.RestoreDirectory = True
+            oSaveDialog.FilterIndex = 1
+            oSaveDialog.RestoreDirectory = True
             '既存データを上書き保存可能且つ上書き保存に対するアラート有り
-            lDialogOpen.CheckFileExists = False
-            lDialogOpen.OverwritePrompt = True
+            oSaveDialog.CheckFileExists = False
+            oSaveDialog.OverwritePrompt = True
 
             'Open押下時処理
-            lAnswer = lDialogOpen.ShowDialog()
+            lAnswer = oSaveDialog.ShowDialog()
             'ファイル名により保存時処理
-            If lAnswer = 1 Then
-                pcOutf = lDialogOpen.FileName
+            If lAnswer = DialogResult.OK Then
+                pcOutf = oSaveDialog.FileName
                 pcTempFile = pcOutf   ' 一時ファイル名のバックアップ
             Else
                 iRet = 999  'エラーコード設定

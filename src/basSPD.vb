@@ -56,7 +56,6 @@ Module basSPD
         Const cFUNCTION_NAME As String = "spdInitFor5_0J"
 
         Dim trg As Control
-        Dim wSpd As FpSpread
 
         gblFuncStack.StartFunc(MODULE_NAME, cFUNCTION_NAME, False)
 
@@ -72,8 +71,7 @@ Module basSPD
         ' The children of a grid are never searched.
         For Each trg In poContainer.Controls
             If TypeOf trg Is FarPoint.Win.Spread.FpSpread Then
-                wSpd = CType(trg, FarPoint.Win.Spread.FpSpread)
-                spdInitFor5_0JSub1(wSpd)
+                spdInitFor5_0JSub1(CType(trg, FarPoint.Win.Spread.FpSpread))
             Else
                 If trg.Controls IsNot Nothing Then
                     If trg.Controls.Count > 0 Then
@@ -94,14 +92,12 @@ Module basSPD
     ''' <remarks></remarks>
     Private Sub spdInitFor5_0JSub1(ByRef poSpd As FarPoint.Win.Spread.FpSpread)
         Const cFUNCTION_NAME As String = "spdInitFor5_0JSub1"
-        Dim bExists As Boolean = False
 
         gblFuncStack.StartFunc(MODULE_NAME, cFUNCTION_NAME, False)
 
         ' A grid that already carries the shared skin is left untouched, so running the
         ' initialiser again on the same form does not redo the styling.
-        bExists = poSpd.Skin.Equals(gSkin)
-        If Not bExists Then
+        If Not poSpd.Skin.Equals(gSkin) Then
 
             poSpd.Skin = gSkin
 
@@ -148,7 +144,6 @@ Module basSPD
     ''' <remarks></remarks>
     Private Function goGetSpreadSkin5_0J() As SpreadSkin
         Const cFUNCTION_NAME As String = "goGetSpreadSkin5_0J"
-        Dim oRet As SpreadSkin
 
         gblFuncStack.StartFunc(MODULE_NAME, cFUNCTION_NAME, False)
 
@@ -228,11 +223,9 @@ Module basSPD
         Dim customSelectionRenderer As DefaultSelectionRenderer = New FarPoint.Win.Spread.DefaultSelectionRenderer()
         customSkin1.SelectionRenderer = customSelectionRenderer
 
-        oRet = customSkin1
-
         gblFuncStack.ExitFunc(MODULE_NAME, cFUNCTION_NAME, False)
 
-        Return oRet
+        Return customSkin1
 
     End Function
 
