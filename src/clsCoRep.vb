@@ -77,7 +77,7 @@ Friend Class clsCoRep
     End Function
 
 
-    Private Sub Class_Initialize_Renamed()
+    Private Sub Class_Initialize()
         ' Errors during setup jump to L0 and are swallowed, so the constructor does not raise. If
         ' CnDraw was not created, the Wrap_ methods report it through their own status checks.
         On Error GoTo L0
@@ -118,7 +118,7 @@ L0:
     '機能:クラスのイベントプロシージャ
     '-------------------------------------------------------
     Public Sub New()
-        Class_Initialize_Renamed()
+        Class_Initialize()
     End Sub
 
 
@@ -170,7 +170,7 @@ L0:
     '-------------------------------------------------------
     '機能:プログラムの初期処理
     '-------------------------------------------------------
-    Public Function Wrap_CoINIT(ByVal hwnd As Integer, ByVal hdc As Integer, ByVal outdev As Integer, ByVal scl As Integer, ByVal mx As Integer, ByVal my_Renamed As Integer, ByVal sx As Integer, ByVal sy As Integer, ByVal fwidth As Integer, ByVal fheight As Integer, ByVal fname As String, ByVal oname As String, ByRef wrk As Integer) As Integer
+    Public Function Wrap_CoINIT(ByVal hwnd As Integer, ByVal hdc As Integer, ByVal outdev As Integer, ByVal scl As Integer, ByVal mx As Integer, ByVal my As Integer, ByVal sx As Integer, ByVal sy As Integer, ByVal fwidth As Integer, ByVal fheight As Integer, ByVal fname As String, ByVal oname As String, ByRef wrk As Integer) As Integer
 
         Dim status As Short
 
@@ -205,11 +205,11 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     ' The offsets are also kept in PVTOffsetX and PVTOffsetY, because
                     ' Wrap_CoChangeForm applies them again to each form it opens.
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -243,9 +243,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -275,9 +275,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -307,9 +307,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -339,9 +339,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -418,7 +418,7 @@ L0:
     '-------------------------------------------------------
     '機能:プログラムの初期処理(プリンタ指定）
     '-------------------------------------------------------
-    Public Function Wrap_CoINITNAME(ByVal hwnd As Integer, ByVal hdc As Integer, ByVal outdev As Integer, ByVal scl As Integer, ByVal mx As Integer, ByVal my_Renamed As Integer, ByVal sx As Integer, ByVal sy As Integer, ByVal fwidth As Integer, ByVal fheight As Integer, ByVal fname As String, ByVal oname As String, ByRef wrk As Integer, ByRef dname As String) As Integer
+    Public Function Wrap_CoINITNAME(ByVal hwnd As Integer, ByVal hdc As Integer, ByVal outdev As Integer, ByVal scl As Integer, ByVal mx As Integer, ByVal my As Integer, ByVal sx As Integer, ByVal sy As Integer, ByVal fwidth As Integer, ByVal fheight As Integer, ByVal fname As String, ByVal oname As String, ByRef wrk As Integer, ByRef dname As String) As Integer
 
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, False)
         Wrap_CoINITNAME = 0
@@ -452,12 +452,12 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
                     PVTLineWidth = 1
                     PVTPattern = ConFillPattern.conPatternNoFill
                     PVTTransparent = True
@@ -485,9 +485,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -518,9 +518,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -551,9 +551,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -584,9 +584,9 @@ L0:
 
                     '描画オフセット設定
                     PVTCnForm.OffsetX = mx
-                    PVTCnForm.OffsetY = my_Renamed
+                    PVTCnForm.OffsetY = my
                     PVTOffsetX = mx
-                    PVTOffsetY = my_Renamed
+                    PVTOffsetY = my
 
                     '各種設定初期
                     PVTLineStyle = ConLineStyle.conLineSolid
@@ -3283,10 +3283,8 @@ L0:
     '-------------------------------------------------------
     '機能:例外処理で締まる関数
     '-------------------------------------------------------
-    Public Function Wrap_ExceptionTerm(ByRef Cowork As Integer) As Integer
+    Public Function Wrap_ExceptionTerm(ByRef wrk As Integer) As Integer
         On Error GoTo L0
-
-        Dim st As Short
 
         gblFuncStack.StartFunc(MODULE_NAME, System.Reflection.MethodBase.GetCurrentMethod.Name, False)
         Wrap_ExceptionTerm = 0
@@ -3295,7 +3293,7 @@ L0:
         ' succeeded and no Wrap_CoTerm or Wrap_CoAbort has cleared the flag since. On Error GoTo
         ' L0 swallows any error raised before L0.
         If PVTCoInitFlag = True Then
-            st = CShort(Wrap_CoAbort(Cowork))
+            Call Wrap_CoAbort(wrk)
             ' Wrap_CoAbort does not raise; it returns 0 or 8. The flag is cleared either way, so a
             ' second call does nothing.
             PVTCoInitFlag = False
@@ -3480,7 +3478,7 @@ L0:
             If InStr(1, printernametmp, "PDF") > 0 Or _
                 InStr(1, printernametmp, "Acrobat") > 0 Then
                 For cnt = 0 To PVTCnDraw.CnPrinters.Count - 1
-                    pn = PVTCnDraw.CnPrinters.Item(CInt(cnt)).PrinterName
+                    pn = PVTCnDraw.CnPrinters.Item(cnt).PrinterName
                     ' The first printer whose name contains none of PDF, Acrobat or FAX is taken.
                     ' FAX is compared against the upper-cased name, so Fax and fax are excluded
                     ' too. If no printer qualifies, the PDF printer stays active and the method
@@ -3491,8 +3489,7 @@ L0:
                         ' The original name is saved before switching, so that
                         ' Wrap_CoPreviewFinish can restore it.
                         PVTSavePrinterName = printernametmp
-                        printernametmp = pn
-                        status = CShort(Wrap_CoSetPrinter(printernametmp))
+                        status = CShort(Wrap_CoSetPrinter(pn))
 
                         If status = -1 Then
                             'CoSetPrinter関数が２回以上呼ばれた
@@ -3590,12 +3587,10 @@ L0:
         If PVTCnDraw Is Nothing Then
             status = -4
         Else
-            Dim Prn As Hos.CnDraw.CnPrinter
             Try
                 ' Reads the name of CnDraw's active printer and needs no job or form. -4 means
                 ' CnDraw was never created.
-                Prn = PVTCnDraw.ActivePrinter
-                printername = Prn.PrinterName
+                printername = PVTCnDraw.ActivePrinter.PrinterName
                 status = 0
             Catch ex As ExceptionInfo.CnException
                 status = -3
@@ -3641,12 +3636,10 @@ L0:
         If PVTCnDraw Is Nothing Then
             status = -4
         Else
-            Dim Prn As Hos.CnDraw.CnPrinter
             Try
                 ' Reads the print quality of CnDraw's active printer and needs no job or form.
                 ' Failures raise 1022, like the other printer calls.
-                Prn = PVTCnDraw.ActivePrinter
-                printerquality = Prn.PrintQuality
+                printerquality = PVTCnDraw.ActivePrinter.PrintQuality
                 status = 0
             Catch ex As ExceptionInfo.CnException
                 status = -3
@@ -3704,12 +3697,10 @@ L0:
                 If PVTCnForm IsNot Nothing Then  'ADD/'10.02.04
                     status = -1
                 Else
-                    Dim Prn As Hos.CnDraw.CnPrinter
                     Try
                         ' A CnException from the printer lookup or from making it active is
                         ' reported as 設定エラー (-3).
-                        Prn = PVTCnDraw.CnPrinters.Items(printername)
-                        PVTCnDraw.ActivePrinter = Prn
+                        PVTCnDraw.ActivePrinter = PVTCnDraw.CnPrinters.Items(printername)
                         status = 0
                     Catch ex As ExceptionInfo.CnException
                         status = -3

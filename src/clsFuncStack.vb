@@ -34,20 +34,20 @@ Public Class clsFuncStack
 		
 		If pblDispErrCont Then
 			' Err holds the latest error, so call this before Err is cleared.
-			strWork = strWork & "エラー番号：" & CStr(Err.Number) & vbNewLine & "エラー内容：" & Err.Description & Chr(13)
+			strWork = strWork & "エラー番号：" & Err.Number & vbNewLine & "エラー内容：" & Err.Description & Chr(13)
 		End If
 		
 		PopupDialog(strWork)
 	End Sub
 	
-	Private Sub Class_Initialize_Renamed()
+	Private Sub Class_Initialize()
 		PVTStackPos = 0
 		PVTCircleFlag = False
 	End Sub
 	
 	Public Sub New()
 		MyBase.New()
-		Class_Initialize_Renamed()
+		Class_Initialize()
 	End Sub
 	
 	Private Sub PopupDialog(ByRef errorMes As String)
